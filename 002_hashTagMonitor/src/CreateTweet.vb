@@ -508,6 +508,17 @@ Public Class CreateTweet
     Private Sub lbDragBar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbDragBar.Click
     End Sub
 
+    Private Sub lbDragBar_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Try
+            If e.Button = System.Windows.Forms.MouseButtons.Left Then
+                bDrag = True
+                pntMStart = lbDragBar.PointToScreen(New Point(e.X, e.Y))
+                pntFStart = Location
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
     Private Sub lbDragBar_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lbDragBar.MouseMove
         Dim pC As System.Drawing.Point
         Dim xDiff, yDiff As Integer

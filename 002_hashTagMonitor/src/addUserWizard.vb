@@ -1029,6 +1029,18 @@ Public Class addUserWizard
     Private pntMStart As Point
     Private pntFStart As Point
 
+    Private Sub lbDragBar_MouseDown(sender As Object, e As MouseEventArgs)
+        Try
+            If e.Button = Windows.Forms.MouseButtons.Left Then
+                bDrag = True
+                pntMStart = lbDragBar.PointToScreen(New Point(e.X, e.Y))
+                pntFStart = Me.Location
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
     Private Sub lbDragBar_MouseMove(sender As Object, e As MouseEventArgs) Handles lbDragBar.MouseMove
         Try
             If bDrag Then

@@ -108,6 +108,18 @@ Partial Public Class fLicWarn
 
     End Sub
 
+    Private Sub lbDragBar_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)
+        Try
+            If e.Button = Windows.Forms.MouseButtons.Left Then
+                Me.bDrag = True
+                Me.pntMStart = Me.lbDragBar.PointToScreen(New Point(e.X, e.Y))
+                Me.pntFStart = Me.Location
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
     Private Sub lbDragBar_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles lbDragBar.MouseMove
         Try
             If bDrag Then

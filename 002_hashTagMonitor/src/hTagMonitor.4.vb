@@ -332,6 +332,20 @@ Partial Public Class hTagMonitor
     Private Sub lbDragBar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbDragBar.Click
     End Sub
 
+    Private Sub lbDragBar_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lbDragBar.MouseDown
+        Try
+            If e.Button = Windows.Forms.MouseButtons.Left Then
+                ' MouseMove moves the form by the mouse's offset from this point.
+                bDrag = True
+                pntMStart = lbDragBar.PointToScreen(New Point(e.X, e.Y))
+                pntFStart = Me.Location
+                FadeOut(0.5F)
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
     Private Sub lbDragBar_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lbDragBar.MouseMove
         Dim pntPos As Point
         Dim iXDif As Integer
@@ -367,6 +381,11 @@ Partial Public Class hTagMonitor
 #End Region
 
     Private Sub FadeOut(ByVal sngOpacity As Single)
+        Try
+            Me.Opacity = sngOpacity
+        Catch ex As Exception
+            Me.Opacity = 1
+        End Try
     End Sub
     Private Sub FadeIn(ByVal sngOpacity As Single)
         Try

@@ -6,10 +6,6 @@ Imports CommonLibrary
 Partial Public Class hTagMonitor
     Inherits System.Windows.Forms.Form
 
-    Friend Property MyRateLimit180 As twtRateLimit
-
-    Friend Property UserAuthInfo As twtUserAuthInfo
-
 
     Private Sub SendEmail()
         Try

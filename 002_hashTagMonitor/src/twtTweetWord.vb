@@ -95,10 +95,10 @@ Public Class twtTweetWord
 				Dim oWC As New WebClient
 				Dim sURL As String
 				sjsonGoogle = ""
-				sURL = "http://api.bit.ly/shorten?version=2.0.1&;amp;amp;amp;" _
+				sURL = "http://api.bit.ly/shorten?version=2.0.1&" _
 					& "longUrl=" _
-					& sHTTP & "&amp;amp;amp;" _
-					& "login=BITLY_LOGIN&amp;amp;amp;" _
+					& sHTTP & "&" _
+					& "login=BITLY_LOGIN&" _
 					& "apiKey=BITLY_API_KEY"
 				sGoogleResponse = oWC.DownloadString(sURL)
 				Dim jsonBitLy As New bitlyResponse(sGoogleResponse)
