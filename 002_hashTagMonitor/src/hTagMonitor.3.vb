@@ -579,7 +579,7 @@ Partial Public Class hTagMonitor
         Try
 
             Dim cPanel As Panel = sender.parent()
-            Dim sIDX As Integer = CInt(cPanel.Tag)
+            Dim sIDX As Integer = CType(cPanel.Tag, twtTweet).PanelIDX
             Dim iIDX As Integer = CInt(cPanel.Controls("lbTUName" & sIDX.ToString("000")).Tag)
 
             If iIDX > -1 Then

@@ -35,7 +35,14 @@ Partial Public Class hTagMonitor
     Private Sub SearchUpdate_Local(ByVal bCanceled As Boolean)
 
         Try
-
+            ' Each follow-up page of a search reports here; True means that page failed.
+            If bCanceled Then
+                sbarExMsg.Text = "Loading more Tweets failed"
+            Else
+                sbarWait.Visible = True
+                sbarStatus.Text = "Loading more Tweets ..."
+            End If
+            sbarStrip.Refresh()
         Catch ex As Exception
         End Try
 
@@ -53,11 +60,11 @@ Partial Public Class hTagMonitor
             Dim dicNewTweets As New Dictionary(Of Integer, twtTweet)
             Dim j As Integer
             For j = 0 To NewTweets.Count - 1
-                dicNewTweets.Add(dicNewTweets.Count, New twtTweet(NewTweets.Item(j)))
+                dicNewTweets.Add(dicNewTweets.Count, New twtTweet(NewTweets.Item(j)) With {.IndexKey = dicNewTweets.Count})
             Next
 
             For j = 0 To LoadedTweets.Count - 1
-                dicNewTweets.Add(dicNewTweets.Count, New twtTweet(LoadedTweets.Item(j)))
+                dicNewTweets.Add(dicNewTweets.Count, New twtTweet(LoadedTweets.Item(j)) With {.IndexKey = dicNewTweets.Count})
                 ' Setting j past the last index ends the loop. The limit is only checked while
                 ' older tweets are appended, so it is the oldest loaded tweets that are left out
                 ' once the combined count reaches 1500.
@@ -288,6 +295,7 @@ Partial Public Class hTagMonitor
             End Try
 
             panTweet.Controls("lbTUName" & tTweet.PanelIDX.ToString("000")).Text = "@" & tTweet.AuthorName & vbNewLine & tTweet.PostDate.ToString
+            panTweet.Controls("lbTUName" & tTweet.PanelIDX.ToString("000")).Tag = tTweet.IndexKey
 
             PicBox = panTweet.Controls("picTRetweet" & tTweet.PanelIDX.ToString("000"))
             ' Already retweeted takes precedence over the own-tweet check. Both states disable the

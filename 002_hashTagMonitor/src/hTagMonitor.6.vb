@@ -217,6 +217,39 @@ Partial Public Class hTagMonitor
 
     End Sub
 
+    Private Sub picScroll_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picScroll.MouseDown
+
+        Try
+            ' The drag starts on the thumb; MouseMove carries it and MouseUp loads the tweet it
+            ' points at.
+            If e.Button = Windows.Forms.MouseButtons.Left AndAlso Me.LoadedTweets.Count > Me.TweetPanels.Count Then
+                Me.bTScroll = True
+                Me.pntScrollMStart = Me.picScroll.PointToScreen(New Point(e.X, e.Y))
+                Me.pntScrollFStart = Me.picScroll.Location
+                Me.iScrollTo = CalcScrollTweet()
+            End If
+        Catch ex As Exception
+            Me.bTScroll = False
+        End Try
+
+    End Sub
+
+    Private Sub picScroll_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picScroll.MouseMove
+
+        Try
+            If Me.bTScroll Then
+                ' Screen coordinates, since the thumb moves under the mouse; the thumb stays
+                ' within the track.
+                Dim pntPos As Point = Me.picScroll.PointToScreen(New Point(e.X, e.Y))
+                Dim iTop As Integer = Me.pntScrollFStart.Y + pntPos.Y - Me.pntScrollMStart.Y
+                Me.picScroll.Top = Math.Max(0, Math.Min(iTop, Me.panScroll.Height - Me.picScroll.Height))
+                Me.iScrollTo = CalcScrollTweet()
+            End If
+        Catch ex As Exception
+        End Try
+
+    End Sub
+
     Private Sub picScroll_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picScroll.MouseUp
 
         '' REQUIRES initial mouse_down event to 'lock' the error to the parent pannel.  It then needs to Turn OFF
@@ -363,7 +396,6 @@ Partial Public Class hTagMonitor
                     Exit Sub
                 Case 0
                     TopY = 0
-                    Exit Sub
                 Case Is >= Me.LoadedTweets.Count - Me.TweetPanels.Count - 1
                     TopY = Me.panScroll.Height - Me.picScroll.Height
                 Case Else
@@ -372,6 +404,8 @@ Partial Public Class hTagMonitor
                     ''   SO SCROLL PROPORTIONATELY TO EACH TWEET
                     TopY = lTScroll * (Me.panScroll.Height - Me.picScroll.Height) \ (Me.LoadedTweets.Count - Me.TweetPanels.Count)
             End Select
+
+            Me.picScroll.Top = TopY
 
         Catch ex As Exception
 

@@ -24,11 +24,12 @@ Public Module App
         Return UI(Function() Global.hashTag_Monitor.My.MyProject.Forms.hTagMonitor)
     End Function
 
-    ''' <summary>Closes any running window and opens a new one; bKeepState keeps the saved files.</summary>
+    ''' <summary>Closes any running window as the user does (it saves its state) and opens a new one;
+    ''' without bKeepState the saved files are removed first.</summary>
     Public Function StartApp(Optional ByVal bLicensed As Boolean = True, Optional ByVal bKeepState As Boolean = False) As hTagMonitor
         UI(Sub()
                For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToList
-                   If TypeOf oForm Is hTagMonitor Then oForm.Dispose()
+                   If TypeOf oForm Is hTagMonitor Then oForm.Close()
                Next
                Global.hashTag_Monitor.My.MyProject.Forms.hTagMonitor = Nothing
            End Sub)
