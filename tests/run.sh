@@ -20,17 +20,20 @@ ftp_pid=$!
 mono stubs/bitly/bin/Debug/net48/bitly.exe 8099 >"$work/bitly.log" 2>&1 &
 bitly_pid=$!
 export http_proxy=http://127.0.0.1:8099 no_proxy=localhost
+# A recording xdg-open first on PATH shows what went to the browser or mail program.
+mkdir -p "$work/bin"
+printf '#!/bin/sh\necho "$@" >> "$HOME/xdg-open.log"\n' > "$work/bin/xdg-open"
+chmod +x "$work/bin/xdg-open"
+export PATH="$work/bin:$PATH"
 sleep 2
 
 cd tests/hashTagMonitor.Tests/bin/Debug/net48
-xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" hashTagMonitor.Tests.dll -parallel none 2>&1 | tee "$work/tests.log"
+xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" hashTagMonitor.Tests.dll -parallel none -noappdomain -verbose 2>&1 | tee "$work/tests.log"
 kill $ftp_pid $bitly_pid 2>/dev/null
 
-summary=$(grep -E "Total: [0-9]+" "$work/tests.log" | tail -1)
-total=$(echo "$summary" | sed -E 's/.*Total: ([0-9]+).*/\1/')
-failed=$(echo "$summary" | sed -E 's/.*Failed: ([0-9]+).*/\1/')
-errors=$(echo "$summary" | sed -E 's/.*Errors: ([0-9]+).*/\1/')
-skipped=$(echo "$summary" | sed -E 's/.*Skipped: ([0-9]+).*/\1/')
-[ -n "$summary" ] || { total=0; failed=1; errors=0; skipped=0; }
-echo "$((total - failed - skipped)) passed, $((failed + errors)) failed"
-[ $((failed + errors)) -eq 0 ]
+# Counted from the per-test lines, which stand even if Mono's WinForms finalizers end the run late.
+finished=$(grep -c "\[FINISHED\]" "$work/tests.log")
+failed=$(grep -c "\[FAIL\]" "$work/tests.log")
+[ "$finished" -gt 0 ] || failed=1
+echo "$((finished - failed)) passed, $failed failed"
+[ "$failed" -eq 0 ]

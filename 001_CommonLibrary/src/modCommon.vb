@@ -61,7 +61,13 @@ Public Module modCommon
     ''' </summary>
     Public Function OpenEmail(ByVal sAddress As String, ByVal sSubject As String, ByVal sBody As String) As Boolean
         Try
-            Process.Start("mailto:" & sAddress & "?subject=" & Uri.EscapeDataString(sSubject) & "&body=" & Uri.EscapeDataString(sBody))
+            Dim sMailTo As String = "mailto:" & sAddress & "?subject=" & Uri.EscapeDataString(sSubject) & "&body=" & Uri.EscapeDataString(sBody)
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                ' xdg-open is the desktop's opener on Linux.
+                Process.Start("xdg-open", """" & sMailTo & """")
+            Else
+                Process.Start(sMailTo)
+            End If
             Return True
         Catch ex As Exception
             Return False

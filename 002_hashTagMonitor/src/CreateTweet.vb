@@ -277,8 +277,13 @@ Public Class CreateTweet
     Private Sub mnuCtTwtTextShortenLink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCtTwtTextShortenLink.Click
         Try
             Dim sWord As twtTweetWord = FindWordUCursor()
-
-
+            ' Replaces the link under the caret with its short one, as typing a link does.
+            If twtTweetWord.IsLink(sWord.Word) Then
+                Dim sShortURL As String = twtTweetWord.getShortURL(twtTweetWord.GetLongURL(sWord.Word))
+                If sShortURL.Length > 0 Then
+                    txTwtText.Text = txTwtText.Text.Substring(0, sWord.StartIDX) & sShortURL.Trim & txTwtText.Text.Substring(sWord.StartIDX + sWord.Word.Length)
+                End If
+            End If
         Catch ex As Exception
         End Try
     End Sub

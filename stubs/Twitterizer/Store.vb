@@ -5,7 +5,7 @@ Imports System.IO
 Imports Newtonsoft.Json
 
 Friend Class StoreUser
-    Public Id As Decimal
+    Public Id As Long
     Public ScreenName As String = ""
     Public Name As String = ""
     Public Location As String = ""
@@ -17,35 +17,35 @@ Friend Class StoreUser
 End Class
 
 Friend Class StoreTweet
-    Public Id As Decimal
-    Public UserId As Decimal
+    Public Id As Long
+    Public UserId As Long
     Public Text As String = ""
     ''' <summary>A tweet without a date is dated AgeMinutes before the first load, then kept.</summary>
     Public Created As Date?
     Public AgeMinutes As Integer
-    Public InReplyToStatusId As Decimal
-    Public RetweetedBy As New List(Of Decimal)
-    Public FavoritedBy As New List(Of Decimal)
+    Public InReplyToStatusId As Long
+    Public RetweetedBy As New List(Of Long)
+    Public FavoritedBy As New List(Of Long)
 End Class
 
 Friend Class StoreList
-    Public Id As Decimal
-    Public OwnerId As Decimal
+    Public Id As Long
+    Public OwnerId As Long
     Public Name As String = ""
     Public Slug As String = ""
     Public Description As String = ""
-    Public Members As New List(Of Decimal)
+    Public Members As New List(Of Long)
 End Class
 
 Friend Class StoreToken
     Public Token As String = ""
     Public Secret As String = ""
     ''' <summary>0 for a request token, the signed-in user for an access token.</summary>
-    Public UserId As Decimal
+    Public UserId As Long
 End Class
 
 Friend Class StoreCalls
-    Public UserId As Decimal
+    Public UserId As Long
     Public Kind As String = ""
     Public WindowStart As Date
     Public Count As Integer
@@ -134,7 +134,7 @@ Friend Class Store
     ''' <summary>
     ''' Lists allow 15 calls and other reads 180 in each 15-minute window; posts carry no limit data.
     ''' </summary>
-    Private Function CountCall(ByVal dUserId As Decimal, ByVal sKind As String) As RateLimiting
+    Private Function CountCall(ByVal dUserId As Long, ByVal sKind As String) As RateLimiting
         Dim oLimit As New RateLimiting
         If sKind = KIND_POST Then Return oLimit
         oLimit.Total = If(sKind = KIND_LISTS, 15, 180)
@@ -156,7 +156,7 @@ Friend Class Store
         Return oLimit
     End Function
 
-    Friend Function UserById(ByVal dId As Decimal) As StoreUser
+    Friend Function UserById(ByVal dId As Long) As StoreUser
         Dim oUser As StoreUser = Users.Find(Function(u) u.Id = dId)
         If oUser Is Nothing Then Throw New ServiceRefusal(RequestResult.NotFound, "Sorry, that user does not exist.")
         Return oUser
@@ -168,7 +168,7 @@ Friend Class Store
         Return oUser
     End Function
 
-    Friend Function TweetById(ByVal dId As Decimal) As StoreTweet
+    Friend Function TweetById(ByVal dId As Long) As StoreTweet
         Dim oTweet As StoreTweet = Tweets.Find(Function(t) t.Id = dId)
         If oTweet Is Nothing Then Throw New ServiceRefusal(RequestResult.NotFound, "Sorry, that tweet does not exist.")
         Return oTweet

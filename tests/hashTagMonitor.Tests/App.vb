@@ -14,7 +14,7 @@ Public Module App
         Dim sDir As String = Path.Combine(Path.GetTempPath, "twt-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(sDir)
         For Each sFile As String In {"sample-data.json", "blank.png"}
-            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, sFile), Path.Combine(sDir, sFile))
+            File.Copy(Path.Combine(Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly.Location), sFile), Path.Combine(sDir, sFile))
         Next
         Environment.SetEnvironmentVariable("TWITTERIZER_DATA", Path.Combine(sDir, "sample-data.json"))
         Return Path.Combine(sDir, "sample-data.json")
@@ -62,5 +62,20 @@ Public Module App
 
     Public Function ShownTweets(ByVal frm As hTagMonitor) As List(Of String)
         Return UI(Function() frm.TweetPanels.Values.Where(Function(p) p.Visible).Select(Function(p) CType(p.Tag, twtTweet).Text).ToList)
+    End Function
+End Module
+
+''' <summary>What went to the browser or mail program through the recording xdg-open of tests/run.sh.</summary>
+Public Module Browser
+    Public Function LastOpened() As String
+        Dim sLog As String = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "xdg-open.log")
+        Dim dtEnd As Date = Now.AddSeconds(10)
+        Do While Not IO.File.Exists(sLog) AndAlso Now < dtEnd
+            Threading.Thread.Sleep(100)
+        Loop
+        Threading.Thread.Sleep(300)
+        Dim sLast As String = IO.File.ReadAllLines(sLog).Last
+        IO.File.Delete(sLog)
+        Return sLast
     End Function
 End Module

@@ -52,19 +52,23 @@ Public Module UiHost
         For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToList
             If Not oForm.Visible OrElse oForm Is oHost Then Continue For
             Dim sType As String = oForm.GetType.Name
+            Dim aAnswer As Action(Of Form) = Nothing
             SyncLock cAnswers
                 Dim iAt As Integer = cAnswers.FindIndex(Function(a) a.Key = sType)
                 If iAt > -1 Then
-                    Dim aAnswer As Action(Of Form) = cAnswers(iAt).Value
+                    aAnswer = cAnswers(iAt).Value
                     cAnswers.RemoveAt(iAt)
-                    Seen.Add(sType)
-                    aAnswer(oForm)
                 ElseIf sType = "fLicWarn" OrElse sType = "MessageBoxForm" Then
                     ' Dialogs no test asked about are closed, so a test never hangs on one.
-                    Seen.Add(sType)
-                    oForm.Close()
+                    aAnswer = Sub(f) f.Close()
                 End If
             End SyncLock
+            If aAnswer IsNot Nothing Then
+                Seen.Add(sType)
+                ' Answered after this tick, so the timer keeps ticking in any dialog the answer opens.
+                Dim oAnswered As Form = oForm
+                oHost.BeginInvoke(Sub() aAnswer(oAnswered))
+            End If
         Next
     End Sub
 
