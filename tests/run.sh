@@ -10,16 +10,16 @@ runner=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools
 work=$(mktemp -d)
 export HOME="$work/home" MONO_IOMAP=all
 mkdir -p "$HOME" "$work/ftp"
-export FTP_TEST_SETTINGS="URL:127.0.0.1:2121
+export FTP_TEST_ROOT="$work/ftp" FTP_TEST_SETTINGS="URL:127.0.0.1:2121
 USER:tester
 PASSWORD:secret
 USEBINARY:true
 PASSIVE:true"
-python3 -m pyftpdlib -i 127.0.0.1 -p 2121 -w -d "$work/ftp" -u tester -P secret >"$work/ftp.log" 2>&1 &
+/usr/bin/python3 tests/ftp-server.py "$work/ftp" 2121 >"$work/ftp.log" 2>&1 &
 ftp_pid=$!
 mono stubs/bitly/bin/Debug/net48/bitly.exe 8099 >"$work/bitly.log" 2>&1 &
 bitly_pid=$!
-export http_proxy=http://127.0.0.1:8099 no_proxy=localhost
+export http_proxy=http://127.0.0.1:8099 no_proxy=localhost,127.0.0.1
 # A recording xdg-open first on PATH shows what went to the browser or mail program.
 mkdir -p "$work/bin"
 printf '#!/bin/sh\necho "$@" >> "$HOME/xdg-open.log"\n' > "$work/bin/xdg-open"
