@@ -4,7 +4,7 @@
 set -u
 cd "$(dirname "$0")/.."
 root=$(pwd)
-dotnet build hashTagMonitor.slnx -nologo -v q -clp:ErrorsOnly || exit 1
+dotnet build hashTagMonitor.slnx -nologo -v q -clp:ErrorsOnly || { echo "0 passed, 1 failed"; exit 1; }
 
 runner=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe
 work=$(mktemp -d)
