@@ -11,7 +11,6 @@ Imports hashTag_Monitor
 Public Module UiHost
     Private oHost As Form
     Private ReadOnly cAnswers As New List(Of KeyValuePair(Of String, Action(Of Form)))
-    Friend ReadOnly Seen As New List(Of String)
 
     Private Sub Start()
         If oHost IsNot Nothing Then Return
@@ -64,7 +63,6 @@ Public Module UiHost
                 End If
             End SyncLock
             If aAnswer IsNot Nothing Then
-                Seen.Add(sType)
                 ' Answered after this tick, so the timer keeps ticking in any dialog the answer opens.
                 Dim oAnswered As Form = oForm
                 oHost.BeginInvoke(Sub() aAnswer(oAnswered))
