@@ -169,7 +169,7 @@ Public Class clsFTPClient
             ' clsFTPDirectory parses them. Any failure returns an empty clsFTPDirectory.
             sSource = sSource.Replace(ControlChars.Cr, ControlChars.Lf).Trim
             lContent = New List(Of String)(sSource.Split(vbLf))
-            Return New clsFTPDirectory(lContent, sFolder)
+            Return New clsFTPDirectory(lContent, sLastDirectory)
         Catch ex As Exception
             Return New clsFTPDirectory
         End Try
