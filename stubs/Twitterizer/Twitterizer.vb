@@ -238,7 +238,8 @@ End Class
 Public Class TwitterSearch
     ''' <summary>
     ''' Every word of the query must occur in the text, ignoring case; "exclude:retweets" (with or
-    ''' without a leading +) leaves out retweets. Newest first, one page of NumberPerPage.
+    ''' without a leading +) leaves out retweets. A query with no other word is refused. Newest
+    ''' first, one page of NumberPerPage.
     ''' </summary>
     Public Shared Function Search(ByVal oTokens As OAuthTokens, ByVal sQuery As String, ByVal oOptions As SearchOptions) As TwitterResponse(Of TwitterSearchResultCollection)
         Return Store.Call(oTokens, Store.KIND_READ,
@@ -252,6 +253,7 @@ Public Class TwitterSearch
                                       cWords.Add(sWord.ToLower)
                                   End If
                               Next
+                              If cWords.Count = 0 Then Throw New ServiceRefusal(RequestResult.BadRequest, "Query parameters are missing.")
                               Dim cFound As List(Of StoreTweet) = oStore.Tweets.FindAll(
                                   Function(t) cWords.TrueForAll(Function(w) t.Text.ToLower.Contains(w)) AndAlso
                                       Not (bNoRTs AndAlso t.Text.StartsWith("RT @")) AndAlso

@@ -73,6 +73,8 @@ Public Class SearchTests
         Assert.Contains("Hash Tags: #nomatchtag", UI(Function() frm.lbQueryInfo.Text))
         UI(Sub() frm.txHashTags.Text = "  ")
         Assert.False(UI(Function() frm.picLoadTweets.Enabled))
+        Search(frm, "")
+        Assert.Empty(ShownTweets(frm))
     End Sub
 
     <Fact>
