@@ -34,6 +34,7 @@ kill $ftp_pid $bitly_pid 2>/dev/null
 # Counted from the per-test lines, which stand even if Mono's WinForms finalizers end the run late.
 finished=$(grep -c "\[FINISHED\]" "$work/tests.log")
 failed=$(grep -c "\[FAIL\]" "$work/tests.log")
+passed=$((finished - failed))
 [ "$finished" -gt 0 ] || failed=1
-echo "$((finished - failed)) passed, $failed failed"
+echo "$passed passed, $failed failed"
 [ "$failed" -eq 0 ]
