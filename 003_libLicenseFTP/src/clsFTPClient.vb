@@ -176,14 +176,19 @@ Public Class clsFTPClient
     End Function
 
     Public Function Upload(ByVal sSourceFile As String, ByVal sTargetFile As String, Optional ByVal bBinary As Boolean = True, Optional ByVal bPassive As Boolean = True, Optional ByVal sRenamePath As String = "") As Boolean
+        Dim bWasBinary As Boolean = Me.bBinary, bWasPassive As Boolean = Me.bPassive
         Try
             If Not File.Exists(sSourceFile) Then
                 Throw New ApplicationException("File " & sSourceFile & " not found")
             End If
             Dim fiTarget As New FileInfo(sSourceFile)
+            ' The flags hold for this transfer only; the client's own modes come back after it.
+            Me.bBinary = bBinary : Me.bPassive = bPassive
             Return Upload(fiTarget, "", sTargetFile, sRenamePath)
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            Me.bBinary = bWasBinary : Me.bPassive = bWasPassive
         End Try
 
     End Function
@@ -251,12 +256,14 @@ Public Class clsFTPClient
     End Function
 
     ''' <summary>
-    ''' The target name is resolved against CurrentDirectory, as in the single-argument overload. A
-    ''' local file that can't be opened ends in False through the outer Catch.
+    ''' The target name is resolved against CurrentDirectory, as in the single-argument overload; an
+    ''' empty name takes the local file's. A local file that can't be opened ends in False through
+    ''' the outer Catch.
     ''' </summary>
     Public Function Upload(ByVal tFInfo As FileInfo, Optional ByVal sTargetFolder As String = "", Optional ByVal sTargetFile As String = "", Optional ByVal sRenPath As String = "") As Boolean
         Try
 
+            If sTargetFile = "" Then sTargetFile = tFInfo.Name
             Dim sActTargetFile As String = Me.CurrentDirectory & "/" & sTargetFile
             Dim bStatus As Boolean = False
             Dim sTargetUri As String = Me.HostName & sActTargetFile.Replace("//", "/")
@@ -400,7 +407,7 @@ Public Class clsFTPClient
 
             Using response As FtpWebResponse = ftpRequest.GetResponse
                 Using strmResponse As Stream = response.GetResponseStream
-                    Using strmTarget As FileStream = fiTargetFile.OpenWrite
+                    Using strmTarget As FileStream = fiTargetFile.Create
                         Try
                             Const iBufSize As Integer = 2048
                             Dim arBuf As Byte() = New Byte(iBufSize - 1) {}

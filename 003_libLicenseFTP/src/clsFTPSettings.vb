@@ -241,10 +241,10 @@ Public Class clsFTPSettings
                     Case "PORT"
                         Try
                             ' CInt rounds decimal text, so "21.6" gives 22. Empty or
-                            ' non-numeric text falls back to 20.
+                            ' non-numeric text falls back to 21.
                             iPort = CInt(cSetting.SettingValue)
                         Catch ex As Exception
-                            iPort = 20
+                            iPort = 21
                         End Try
                     Case "IP"
                         sIP = cSetting.SettingValue

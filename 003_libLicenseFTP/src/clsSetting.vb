@@ -179,7 +179,7 @@ Public Class clsSetting
     ''' </summary>
     Public ReadOnly Property ValueAsBoolean() As Boolean
         Get
-            Select Case sValue.ToUpper
+            Select Case UCase(sValue)
                 Case "YES", "TRUE", "1"
                     Return True
                 Case Else

@@ -21,7 +21,7 @@ Public Class FtpTests
         Assert.True(oSet.UseBinary)
         Assert.False(oSet.UsePassive)
         Assert.True(oSet.KeepAlive)
-        Assert.Equal(20, New clsFTPSettings("PORT:abc").Port)
+        Assert.Equal(21, New clsFTPSettings("PORT:abc").Port)
     End Sub
 
     <Fact>
@@ -79,6 +79,10 @@ Public Class FtpTests
         File.WriteAllText(sBack, "kept")
         Assert.False(oClient.Download("notes.txt", sBack))
         Assert.Equal("kept", File.ReadAllText(sBack))
+        ' With overwrite, a longer local file is replaced whole.
+        File.WriteAllText(sBack, "a longer local text")
+        Assert.True(oClient.Download("notes.txt", sBack, True))
+        Assert.Equal("first line", File.ReadAllText(sBack))
 
         Assert.True(oClient.FtpRename("notes.txt", "renamed.txt"))
         Assert.True(File.Exists(Path.Combine(sServerRoot, "renamed.txt")))
@@ -86,6 +90,13 @@ Public Class FtpTests
         Assert.True(oClient.FtpDelete("renamed.txt"))
         Assert.False(oClient.FtpFileExists("renamed.txt"))
         Assert.Equal(-1L, oClient.GetFileSize("renamed.txt"))
+
+        ' The upload's own binary and passive flags hold over the client's ASCII, active modes.
+        File.WriteAllText(sFile, "a" & vbCrLf & "b")
+        oClient.UseBinary = False
+        oClient.UsePassive = False
+        Assert.True(oClient.Upload(sFile, "lines.txt"))
+        Assert.Equal("a" & vbCrLf & "b", File.ReadAllText(Path.Combine(sServerRoot, "lines.txt")))
     End Sub
 
     <Fact>
