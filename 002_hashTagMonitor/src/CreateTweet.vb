@@ -197,6 +197,9 @@ Public Class CreateTweet
                                     ' left as it was. On success the rebuilt text is trimmed
                                     ' around the link and ends with one space.
                                     txTwtText.Text = txTwtText.Text.Substring(0, T.StartIDX).Trim & " " & sShortURL.Trim & " " & txTwtText.Text.Substring(T.StartIDX + T.Word.Trim.Length).Trim & " "
+                                    ' Setting the text ran this handler again over the new text,
+                                    ' so the offsets of the words left here are out of date.
+                                    Exit For
                                 End If
                             End If
                         End If
@@ -349,7 +352,7 @@ Public Class CreateTweet
 
                 'Add a trailing space if clipboard data does not contain it,
                 ' text exists before and the pasted text is inserted in front of an non-space character
-                If (sPText(sPText.Length - 1) <> " " AndAlso txTwtText.Text.Length > 0 AndAlso (iSL = 0 OrElse txTwtText.Text(iSL - 1) <> " ")) Then
+                If (sPText(sPText.Length - 1) <> " " AndAlso txTwtText.Text.Length > 0 AndAlso (iSL = txTwtText.Text.Length OrElse txTwtText.Text(iSL) <> " ")) Then
                     sPText &= " "
                 End If
 

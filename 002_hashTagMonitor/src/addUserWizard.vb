@@ -64,8 +64,8 @@ Public Class addUserWizard
             Me.Region = New Region(TheDrawingPath)
             sbarExMsg.Text = ""
 
-            ' A throw here lands in the empty catch below, so the lists, user rows and tooltips
-            ' are not filled for this session.
+            ' A throw here lands in the catch below, which shows its message; the lists, user rows
+            ' and tooltips are not filled for this session.
             If hTagMonitor.MyRateLimit180.CurrentRateLimit = 0 Then
                 Throw New ApplicationException("Twitter API Rate Limit (350/h) Reached (51).")
             End If
@@ -75,6 +75,7 @@ Public Class addUserWizard
             ' Each response updates the shared rate-limit counters that every guard in this form
             ' reads.
             hTagMonitor.RateLimitUpdate_Remote(oTwtResp.RateLimiting)
+            If oTwtResp.Result <> RequestResult.Success Then Throw New ApplicationException(oTwtResp.ErrorMessage)
 
             cUserLists = oTwtResp.ResponseObject
 
@@ -98,7 +99,7 @@ Public Class addUserWizard
 
 
         Catch ex As Exception
-
+            sbarExMsg.Text = ex.Message
         End Try
     End Sub
 #Region "Populate User's Lists Sub"
@@ -269,8 +270,8 @@ Public Class addUserWizard
                 Try
 
 
-                    ' Exactly 5 calls left stops before the first request.
-                    If hTagMonitor.MyRateLimit180.CurrentRateLimit = 5 Then
+                    ' Five or fewer calls left stop before the first request.
+                    If hTagMonitor.MyRateLimit180.CurrentRateLimit <= 5 Then
                         Throw New ApplicationException("Twitter API Rate Limit (180/15 min) Reached (153).")
                     End If
 
@@ -447,8 +448,8 @@ Public Class addUserWizard
                                     _sbToolTip.Append("...")
                                 End If
                             End If
-                            ' The loop exits once five members have been counted, so the label
-                            ' lists at most five handles.
+                            ' The label lists at most five handles and the tooltip twenty; the
+                            ' loop exits once both are complete.
                             If _iCount < 5 Then
                                 lbListInfo.Text &= vbCrLf & "@" & _listTwUser.Handle
                             End If
@@ -457,7 +458,7 @@ Public Class addUserWizard
                             End If
 
                             _iCount += 1
-                            If _iCount = 5 Then
+                            If _iCount = 21 Then
                                 Exit For
                             End If
                         Next
@@ -657,13 +658,15 @@ Public Class addUserWizard
                 Dim bottom = Color.LightSlateGray
                 Dim top = Color.DarkSlateGray
 
-                Dim brush As Brush = New Drawing2D.LinearGradientBrush(rc, bottom, top, Drawing2D.LinearGradientMode.Vertical)
-                e.Graphics.FillRectangle(brush, rc)
-                e.Graphics.DrawString(e.SubItem.Text, New Font(lstV.Font.Name, lstV.Font.Size, FontStyle.Regular), Brushes.PaleTurquoise, rc)
+                Using brush As Brush = New Drawing2D.LinearGradientBrush(rc, bottom, top, Drawing2D.LinearGradientMode.Vertical), fnt As New Font(lstV.Font.Name, lstV.Font.Size, FontStyle.Regular)
+                    e.Graphics.FillRectangle(brush, rc)
+                    e.Graphics.DrawString(e.SubItem.Text, fnt, Brushes.PaleTurquoise, rc)
+                End Using
             Else
-                Dim brush As Brush = New SolidBrush(Color.White)
-                e.Graphics.FillRectangle(brush, rc)
-                e.Graphics.DrawString(e.SubItem.Text, New Font(lstV.Font.Name, lstV.Font.Size, FontStyle.Regular), Brushes.DarkSlateGray, rc)
+                Using brush As Brush = New SolidBrush(Color.White), fnt As New Font(lstV.Font.Name, lstV.Font.Size, FontStyle.Regular)
+                    e.Graphics.FillRectangle(brush, rc)
+                    e.Graphics.DrawString(e.SubItem.Text, fnt, Brushes.DarkSlateGray, rc)
+                End Using
             End If
 
             ' OwnerDraw stops the list drawing its own check boxes, so a 15 x 15 box is painted 5
@@ -905,6 +908,8 @@ Public Class addUserWizard
         Try
             ' Reads the user again from the service by the ID in the Tag, costing one call.
             Dim oUser As Twitterizer.TwitterUser = GetTUserByID(grUserInfo.Tag)
+            ' A failed or refused lookup gives an empty user, which is not added.
+            If oUser.Id = 0 Then Exit Sub
 
             If Not cUsers.ContainsKey(oUser.Id) Then
                 cUsers.Add(oUser.Id, New twtUser(oUser))

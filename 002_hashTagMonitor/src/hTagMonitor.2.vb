@@ -217,6 +217,7 @@ Partial Public Class hTagMonitor
             cPath.AddLine(Width, Height, 0, Height)
             cPath.CloseFigure()
             Region = New Region(cPath)
+            cPath.Dispose()
 
             iFault = 453
             sWinUserAppData = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
@@ -357,8 +358,8 @@ Partial Public Class hTagMonitor
                         End If
                         If cCtrl.Name.ToLower.StartsWith("sbarstri") Then
                             Try
-                                For Each oI In CType(cCtrl, StatusStrip).Items
-                                    cCtrl.Font = New Font(cCtrl.Font.Name, cCtrl.Font.Size - 1, cCtrl.Font.Style)
+                                For Each oI As ToolStripItem In CType(cCtrl, StatusStrip).Items
+                                    oI.Font = New Font(oI.Font.Name, oI.Font.Size - 1, oI.Font.Style)
                                 Next
                             Catch ex As Exception
 
@@ -372,6 +373,7 @@ Partial Public Class hTagMonitor
                 Next
 
             End If
+            s.Dispose()
         Catch ex As Exception
             sbarExMsg.Text = ex.Message & " (464)"
         End Try

@@ -446,7 +446,7 @@ Partial Public Class hTagMonitor
         'Definition of the WebClient to use for Shortening 
         Dim web As New WebClient()
         'Adds the Http:// if it doesn't exist 
-        If Not url.StartsWith("http://") Then
+        If Not url.StartsWith("http://") AndAlso Not url.StartsWith("https://") Then
             url = "http://" + url
         End If
         'URL to send to BitLy Api 

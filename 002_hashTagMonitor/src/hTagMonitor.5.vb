@@ -208,10 +208,11 @@ Partial Public Class hTagMonitor
             End If
 
             ' Runs when the lookup is skipped or fails with a non-success result. If
-            ' GetTweetDetail throws, the outer Catch skips this call as well.
+            ' GetTweetDetail throws, the outer Catch makes this call instead.
             SetTweetPanelDetail(tSetTweet)
 
         Catch ex As Exception
+            SetTweetPanelDetail(tSetTweet)
         End Try
 
     End Sub

@@ -70,7 +70,7 @@ Partial Public Class hTagMonitor
 
 
         Catch ex As Exception
-
+            Me.sbarExMsg.Text = ex.Message
         End Try
 
     End Sub
@@ -92,6 +92,7 @@ Partial Public Class hTagMonitor
             If t.Name = "Segoe" Then Fnt = New Font("Seqoe", lvwOwner.Font.Size, FontStyle.Bold)
 
             e.Graphics.DrawString(e.Header.Text, Fnt, Brushes.LightSlateGray, e.Bounds, LvwstrFrmt)
+            Fnt.Dispose() : t.Dispose() : LvwstrFrmt.Dispose()
 
         Catch ex As Exception
 
@@ -120,14 +121,20 @@ Partial Public Class hTagMonitor
                 clr2 = Color.DarkSlateGray
                 linGrBrush = New Drawing2D.LinearGradientBrush(lvwrct, clr1, clr2, Drawing2D.LinearGradientMode.Vertical)
                 e.Graphics.FillRectangle(linGrBrush, lvwrct)
-                e.Graphics.DrawString(e.SubItem.Text, New Font(lvwOwner.Font.Name, lvwOwner.Font.Size, FontStyle.Regular), Brushes.PaleTurquoise, lvwrct)
+                linGrBrush.Dispose()
+                Using fntItem As New Font(lvwOwner.Font.Name, lvwOwner.Font.Size, FontStyle.Regular)
+                    e.Graphics.DrawString(e.SubItem.Text, fntItem, Brushes.PaleTurquoise, lvwrct)
+                End Using
 
             Else
 
                 Dim backColor As Color = Color.White
                 Dim backBrush As Brush = New SolidBrush(backColor)
                 e.Graphics.FillRectangle(backBrush, lvwrct)
-                e.Graphics.DrawString(e.SubItem.Text, New Font(lvwOwner.Font.Name, lvwOwner.Font.Size, FontStyle.Regular), Brushes.DarkSlateGray, lvwrct)
+                backBrush.Dispose()
+                Using fntItem As New Font(lvwOwner.Font.Name, lvwOwner.Font.Size, FontStyle.Regular)
+                    e.Graphics.DrawString(e.SubItem.Text, fntItem, Brushes.DarkSlateGray, lvwrct)
+                End Using
 
             End If
 
@@ -299,7 +306,7 @@ Partial Public Class hTagMonitor
             Dim ptCursor As New Point(e.X, e.Y)
             Dim ptMid As Point = Me.picScroll.Location
             Dim ptTest As New Point(ptMid.X, Me.picScroll.Location.Y)
-            Dim ptEnd As New Point(Me.picScroll.Location.X + Me.picScroll.Height, Me.picScroll.Location.Y + Me.picScroll.Width)
+            Dim ptEnd As New Point(Me.picScroll.Location.X + Me.picScroll.Width, Me.picScroll.Location.Y + Me.picScroll.Height)
 
             Dim lavailScroll As Integer = 0
             Dim lTScroll As Integer
@@ -349,7 +356,7 @@ Partial Public Class hTagMonitor
 
                 Dim lpCursor As New Point(e.X, e.Y)
                 Dim lpTest As New Point(Me.picScroll.Location.X, Me.picScroll.Location.Y)
-                Dim lpEnd As New Point(Me.picScroll.Location.X + Me.picScroll.Height, Me.picScroll.Location.Y + Me.picScroll.Width)
+                Dim lpEnd As New Point(Me.picScroll.Location.X + Me.picScroll.Width, Me.picScroll.Location.Y + Me.picScroll.Height)
                 Dim sScrlMsg As String = ""
 
                 If lpCursor.Y < lpTest.Y Then
@@ -701,7 +708,7 @@ Partial Public Class hTagMonitor
             End If
 
         Catch ex As Exception
-
+            Me.sbarExMsg.Text = ex.Message
         End Try
 
     End Sub
@@ -711,7 +718,7 @@ Partial Public Class hTagMonitor
         Try
             Dim oPicBox As PictureBox = sender
 
-            If SrchOptFromForm.PresetIdHash <> Me.sSrchCompHash Then
+            If SrchOptFromForm.SearchChangeHash <> Me.sSrchCompHash Then
                 oPicBox.Image = My.Resources.btnRefreshRed26_MClick
             Else
                 oPicBox.Image = My.Resources.btnRefresh26_MClick

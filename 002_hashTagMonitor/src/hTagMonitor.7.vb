@@ -240,7 +240,7 @@ Partial Public Class hTagMonitor
 
     Friend Sub GoToFAQ()
         Try
-            System.Diagnostics.Process.Start("http://www.caldaria.example/Products.aspx")
+            System.Diagnostics.Process.Start("http://www.caldaria.example/ProductPages/hTagMonitorFAQ.aspx")
         Catch ex As Exception
 
         End Try
@@ -510,9 +510,9 @@ Partial Public Class hTagMonitor
                 Case Is = 0
                     'first tweet is current
                     iNewScrollTop = 0
-                ' Within one tweet of the last page, the thumb snaps to the bottom of the track.
-                ' This case is checked only after index 0 has been handled.
-                Case Is >= LoadedTweets.Count - TweetPanels.Count - 1
+                ' On the last page the thumb sits at the bottom of the track. This case is
+                ' checked only after index 0 has been handled.
+                Case Is >= LoadedTweets.Count - TweetPanels.Count
                     iNewScrollTop = panScroll.Height - picScroll.Height
                 Case Else
                     'calc to new top val

@@ -148,7 +148,7 @@ Public Class twtFetchTweets
             'bLimitReached: Flag to indicate when the search limits have been reached
             Dim bLimitReached As Boolean = False
 
-            twSrchOpt.ResultType = Twitterizer.SearchOptionsResultType.Popular
+            twSrchOpt.ResultType = Twitterizer.SearchOptionsResultType.Recent
             ' This replaces any SinceDate set by the constructor, so Limit 1 to 3 have no effect
             ' on this method.
             twSrchOpt.SinceDate = Now.AddDays(-60) 'trick this looks back 60 days to find ALL tweets.
@@ -163,7 +163,7 @@ Public Class twtFetchTweets
 
             'tweets.ResponseObject the same as Twittizer.Twitter.search() 
             'tweets.Result when certainly more reliable.. 
-            While tweets.Result = RequestResult.Success And tweets.ResponseObject.Count > 0 And Not bLimitReached
+            While tweets.Result = RequestResult.Success AndAlso tweets.ResponseObject.Count > 0 And Not bLimitReached
                 'Increment the running count by the number of tweets.responseObject.Count
                 iRunningCount += tweets.ResponseObject.Count
 
@@ -206,15 +206,15 @@ Public Class twtFetchTweets
                 bLimitReached = bLimitReached OrElse Not bFound
 
                 bLimitReached = bLimitReached OrElse IsNothing(tweets.ResponseObject)
-                ' When no count was chosen, iGetCount is -1 and twtFetched.Count >= -1 is always
-                ' true, so this method then stops after the first page of up to 100 tweets.
+                ' When no count was chosen, iGetCount is -1 and the count test is left out, so
+                ' paging goes on until a short page or the search limit.
                 If Not bLimitReached Then
                     'bLimitReached will be set to true if we have been shortchanged on tweets that are returned to us. 
                     bLimitReached = bLimitReached OrElse _
                         tweets.ResponseObject.Count < twSrchOpt.NumberPerPage OrElse _
                           iRunningCount >= iTwitterSearchLimit OrElse _
                             tweets.ResponseObject.Count = 0 OrElse _
-                              twtFetched.Count >= iGetCount
+                              (iGetCount > 0 AndAlso twtFetched.Count >= iGetCount)
                 End If
 
                 'And provided that it wasn;t a miserable failure
@@ -300,7 +300,7 @@ Public Class twtFetchTweets
 
             'tweets.ResponseObject the same as Twittizer.Twitter.search() 
             'tweets.Result when certainly more reliable.. 
-            While tweets.Result = RequestResult.Success And tweets.ResponseObject.Count > 0 And Not bLimitReached
+            While tweets.Result = RequestResult.Success AndAlso tweets.ResponseObject.Count > 0 And Not bLimitReached
                 'Increment the running count by the number of tweets.responseObject.Count
                 iRunningCount += tweets.ResponseObject.Count
                 'iterate through the tweets.
@@ -327,13 +327,13 @@ Public Class twtFetchTweets
                     'if the date list does not contain an index for the tweet ts.id
                     If Not twtIDList.Contains(ts.Id) Then twtIDList.Add(ts.Id)
                     'released from detailed call back (newest tweets return firsts in the recent searches.)
-                    'if tweets are newer than our since date
-                    If twSrchOpt.SinceDate.Ticks < ts.CreatedDate.Ticks Then twSrchOpt.SinceDate = New DateTime(ts.CreatedDate.Ticks)
+                    'the next page ends just below the oldest tweet seen so far
+                    If twSrchOpt.MaxId = 0 OrElse ts.Id <= twSrchOpt.MaxId Then twSrchOpt.MaxId = ts.Id - 1
                     'set the bLimitReached flag to false or true. 
-                    bLimitReached = iTwitterSearchLimit <= twtFetched.Count
+                    bLimitReached = iTwitterSearchLimit <= twtFetched.Count OrElse (iGetCount > 0 AndAlso twtFetched.Count >= iGetCount)
 
-                    ' This method caps only on iTwitterSearchLimit; iGetCount affects just the
-                    ' page size.
+                    ' This method caps on iTwitterSearchLimit, and on iGetCount when a count was
+                    ' chosen.
                     If bLimitReached Then
                         Exit For
                     End If
@@ -351,9 +351,9 @@ Public Class twtFetchTweets
                 Else
                     'Provide a quick heartbeat update.. alive'ish..
                     sErrCode = "0"
-                    ' The repeated request differs only in SinceDate, which the loop moved up to
-                    ' the newest CreatedDate seen. Tweets are still filtered against datSnc, the
-                    ' date held when the method began.
+                    ' The repeated request differs only in MaxId, which the loop moved below the
+                    ' oldest tweet seen. Tweets are still filtered against datSnc, the date held
+                    ' when the method began.
                     tweets = TwitterSearch.Search(oAccessTokens, sSearchString, twSrchOpt)
                     'Call the Rate Limit update event to let the app know what is going on.
                     RateLimitUpdate.Invoke(tweets.RateLimiting)
@@ -418,7 +418,7 @@ Public Class twtFetchTweets
 
             'tweets.ResponseObject the same as Twittizer.Twitter.search() 
             'tweets.Result when certainly more reliable.. 
-            While tweets.Result = RequestResult.Success And tweets.ResponseObject.Count > 0 And Not bLimitReached
+            While tweets.Result = RequestResult.Success AndAlso tweets.ResponseObject.Count > 0 And Not bLimitReached
                 'Increment the running count by the number of tweets.responseObject.Count
                 iRunningCount += tweets.ResponseObject.Count
 
@@ -445,8 +445,8 @@ Public Class twtFetchTweets
                     'if the date list does not contain an index for the tweet ts.id
                     If Not twtIDList.Contains(ts.Id) Then twtIDList.Add(ts.Id)
 
-                    'if the sinceID is smaller than current ID for the tweet prep for next group of tweets
-                    If CType(ts.Id, ULong) > sSinceID OrElse sSinceID = 0 Then sSinceID = CType(ts.Id, ULong)
+                    'if the current ID for the tweet is smaller than sSinceID prep for next group of tweets
+                    If CType(ts.Id, ULong) < sSinceID OrElse sSinceID = 0 Then sSinceID = CType(ts.Id, ULong)
                     'set the bLimitReached flag to false or true. 
                     bLimitReached = iTwitterSearchLimit <= twtFetched.Count
                     'exit the loop while we are still ahead.
@@ -454,20 +454,19 @@ Public Class twtFetchTweets
                 Next
                 'bLimitReached will be set to true if we have been shortchanged on tweets that are returned to us. 
                 bLimitReached = bLimitReached OrElse IsNothing(tweets.ResponseObject)
-                ' Same rule as FetchByCount: with iGetCount at -1 the last test is always true, so
-                ' only the first page is read unless a count was set.
+                ' The count test holds only when a count was set; with iGetCount at -1 paging goes
+                ' on until a short page or the search limit.
                 If Not bLimitReached Then
                     bLimitReached = bLimitReached OrElse tweets.ResponseObject.Count < twSrchOpt.NumberPerPage OrElse _
                         iRunningCount >= iTwitterSearchLimit OrElse _
                           tweets.ResponseObject.Count = 0 OrElse _
-                            twtFetched.Count >= iGetCount
+                            (iGetCount > 0 AndAlso twtFetched.Count >= iGetCount)
                 End If
                 'And provided that it wasn;t a miserable failure
                 If Not bLimitReached Then
-                    ' Here sSinceID holds the highest ID seen, and MaxId is set to it, so the next
-                    ' request is capped at the newest tweet already read; a repeat is skipped
-                    ' through twtIDList.
-                    twSrchOpt.MaxId = sSinceID
+                    ' Here sSinceID holds the lowest ID seen, and MaxId is set one below it, so the
+                    ' next request starts strictly older, as in FetchByCount.
+                    twSrchOpt.MaxId = sSinceID - 1
                     sErrCode = "0"
                     tweets = TwitterSearch.Search(oAccessTokens, sSearchString, twSrchOpt)
                     'Call the Rate Limit update event to let the app know what is going on.

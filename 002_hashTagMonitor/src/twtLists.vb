@@ -137,15 +137,15 @@ Public Class cachedLists
     Public Shared Function SeralizeUserLists(ByVal oLists As cachedLists, ByVal sPath As String) As Boolean
         Try
             Dim formatter As New BinaryFormatter
-            Dim stream As FileStream
             ' FileMode.Create truncates an existing file, so the seek to the end below stays at
             ' position 0 and the old cache is replaced, not appended to.
-            stream = File.Open(sPath, FileMode.Create)
-            stream.Seek(0, SeekOrigin.End)
-            ' Every object reachable from oLists must be marked Serializable. Otherwise Serialize
-            ' throws and the function returns False instead of raising the error.
-            formatter.Serialize(stream, oLists)
-            stream.Close()
+            Using stream As FileStream = File.Open(sPath, FileMode.Create)
+                stream.Seek(0, SeekOrigin.End)
+                ' Every object reachable from oLists must be marked Serializable. Otherwise
+                ' Serialize throws, the file is closed and the function returns False instead of
+                ' raising the error.
+                formatter.Serialize(stream, oLists)
+            End Using
             Return True
         Catch ex As Exception
             Return False
@@ -163,14 +163,13 @@ Public Class cachedLists
             If sPath.Length = 0 OrElse Not File.Exists(sPath) Then
                 Return New cachedLists
             End If
-            Dim stream As FileStream
             Dim formatter As New BinaryFormatter
             Dim oLists As New cachedLists
-            stream = File.OpenRead(sPath)
-            ' If the file holds another type or is damaged, the cast or Deserialize throws and an
-            ' empty cache is returned, so callers cannot tell a bad file from a missing one.
-            oLists = DirectCast(formatter.Deserialize(stream), cachedLists)
-            stream.Close()
+            Using stream As FileStream = File.OpenRead(sPath)
+                ' If the file holds another type or is damaged, the cast or Deserialize throws and
+                ' an empty cache is returned, so callers cannot tell a bad file from a missing one.
+                oLists = DirectCast(formatter.Deserialize(stream), cachedLists)
+            End Using
             Return oLists
         Catch ex As Exception
             Return New cachedLists

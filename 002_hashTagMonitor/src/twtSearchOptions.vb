@@ -45,10 +45,10 @@ Public Class twtSearchOptions
 
 		Try
 			Dim bf As New BinaryFormatter
-			Dim fs As FileStream = File.Open(sPath, FileMode.Create)
-			fs.Seek(0, SeekOrigin.End)
-			bf.Serialize(fs, oSrchOpt)
-			fs.Close()
+			Using fs As FileStream = File.Open(sPath, FileMode.Create)
+				fs.Seek(0, SeekOrigin.End)
+				bf.Serialize(fs, oSrchOpt)
+			End Using
 			Return True
 
 		Catch ex As Exception
@@ -66,9 +66,9 @@ Public Class twtSearchOptions
 			Else
 				Dim bf As New BinaryFormatter
 				Dim oReturn As New twtSearchOptions
-				Dim fs As FileStream = File.OpenRead(sPath)
-				oReturn = CType(bf.Deserialize(fs), twtSearchOptions)
-				fs.Close()
+				Using fs As FileStream = File.OpenRead(sPath)
+					oReturn = CType(bf.Deserialize(fs), twtSearchOptions)
+				End Using
 				Return oReturn
 			End If
 
@@ -81,10 +81,10 @@ Public Class twtSearchOptions
 	Shared Function SerializeDictionary(ByVal tList As Dictionary(Of String, twtSearchOptions), ByVal sPath As String) As Boolean
 		Try
 			Dim bf As New BinaryFormatter
-			Dim fs As FileStream = File.Open(sPath, FileMode.Create)
-			fs.Seek(0, SeekOrigin.End)
-			bf.Serialize(fs, tList)
-			fs.Close()
+			Using fs As FileStream = File.Open(sPath, FileMode.Create)
+				fs.Seek(0, SeekOrigin.End)
+				bf.Serialize(fs, tList)
+			End Using
 			Return True
 
 		Catch ex As Exception
@@ -101,9 +101,9 @@ Public Class twtSearchOptions
 			Else
 				Dim bf As New BinaryFormatter
 				Dim oReturn As New Dictionary(Of String, twtSearchOptions)
-				Dim fs As FileStream = File.OpenRead(sPath)
-				oReturn = CType(bf.Deserialize(fs), Dictionary(Of String, twtSearchOptions))
-				fs.Close()
+				Using fs As FileStream = File.OpenRead(sPath)
+					oReturn = CType(bf.Deserialize(fs), Dictionary(Of String, twtSearchOptions))
+				End Using
 				Return oReturn
 			End If
 

@@ -97,7 +97,7 @@ Public Class twtTweetWord
 				sjsonGoogle = ""
 				sURL = "http://api.bit.ly/shorten?version=2.0.1&" _
 					& "longUrl=" _
-					& sHTTP & "&" _
+					& Uri.EscapeDataString(sBaseURL.Trim) & "&" _
 					& "login=BITLY_LOGIN&" _
 					& "apiKey=BITLY_API_KEY"
 				sGoogleResponse = oWC.DownloadString(sURL)
@@ -132,7 +132,7 @@ Public Class twtTweetWord
     Property WordType() As Integer
 		Get
 			'----now check to see if word is a hashtag, @user, or link----
-			Select Case Me.Word.Substring(0, 1).ToLower
+			Select Case Left(Me.Word, 1).ToLower
 				Case "@"
 					If Me.Word.Trim.Length < 2 Then
 						iWType = WORD_WORD

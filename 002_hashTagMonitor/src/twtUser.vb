@@ -88,6 +88,7 @@ Public Class twtUser
             Me.ProfileInfo = tNUser.ProfileInfo
             Me.ImageURL = tNUser.ImageURL
             Me.ShowTweets = tNUser.ShowTweets
+            Me.NumberOfFollowers = tNUser.NumberOfFollowers
         Catch ex As Exception
 
         End Try

@@ -9,12 +9,11 @@ Public Class twtUserAuthInfo
     Public Shared Function SerializeUserAuthInfo(ByVal oUAuthInfo As twtUserAuthInfo, ByVal sPath As String) As Boolean
         Try
             Dim Serializer As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-            Dim SerializedStream As System.IO.FileStream
             'now write it to file using a Filestream
-            SerializedStream = System.IO.File.Open(sPath, FileMode.Create)
-            SerializedStream.Seek(0, SeekOrigin.End)
-            Serializer.Serialize(SerializedStream, oUAuthInfo)
-            SerializedStream.Close()
+            Using SerializedStream As System.IO.FileStream = System.IO.File.Open(sPath, FileMode.Create)
+                SerializedStream.Seek(0, SeekOrigin.End)
+                Serializer.Serialize(SerializedStream, oUAuthInfo)
+            End Using
             Return True
         Catch ex As Exception
             Return False
@@ -24,10 +23,10 @@ Public Class twtUserAuthInfo
         Try
             If sPath.Length = 0 OrElse Not File.Exists(sPath) Then Return New twtUserAuthInfo()
             Dim Deserializer As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-            Dim oRes As New twtUserAuthInfo(), SerializedStream As System.IO.FileStream
-            SerializedStream = System.IO.File.OpenRead(sPath)
-            oRes = CType(Deserializer.Deserialize(SerializedStream), twtUserAuthInfo)
-            SerializedStream.Close()
+            Dim oRes As New twtUserAuthInfo()
+            Using SerializedStream As System.IO.FileStream = System.IO.File.OpenRead(sPath)
+                oRes = CType(Deserializer.Deserialize(SerializedStream), twtUserAuthInfo)
+            End Using
             Return oRes
         Catch ex As Exception
             Return New twtUserAuthInfo()
@@ -37,12 +36,11 @@ Public Class twtUserAuthInfo
     Public Shared Function SerializeDictionary(ByVal tList As Dictionary(Of String, twtUserAuthInfo), ByVal sPath As String) As Boolean
         Try
             Dim Serializer As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-            Dim SerializedStream As System.IO.FileStream
             'now write it to file using a Filestream
-            SerializedStream = System.IO.File.Open(sPath, FileMode.Create)
-            SerializedStream.Seek(0, SeekOrigin.End)
-            Serializer.Serialize(SerializedStream, tList)
-            SerializedStream.Close()
+            Using SerializedStream As System.IO.FileStream = System.IO.File.Open(sPath, FileMode.Create)
+                SerializedStream.Seek(0, SeekOrigin.End)
+                Serializer.Serialize(SerializedStream, tList)
+            End Using
             Return True
         Catch ex As Exception
             Return False
@@ -52,10 +50,10 @@ Public Class twtUserAuthInfo
         Try
             If sPath.Length = 0 OrElse Not File.Exists(sPath) Then Return New Dictionary(Of String, twtUserAuthInfo)
             Dim Deserializer As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-            Dim oRes As New Dictionary(Of String, twtUserAuthInfo)(), SerializedStream As System.IO.FileStream
-            SerializedStream = System.IO.File.OpenRead(sPath)
-            oRes = CType(Deserializer.Deserialize(SerializedStream), Dictionary(Of String, twtUserAuthInfo))
-            SerializedStream.Close()
+            Dim oRes As New Dictionary(Of String, twtUserAuthInfo)()
+            Using SerializedStream As System.IO.FileStream = System.IO.File.OpenRead(sPath)
+                oRes = CType(Deserializer.Deserialize(SerializedStream), Dictionary(Of String, twtUserAuthInfo))
+            End Using
             Return oRes
         Catch ex As Exception
             Throw ex

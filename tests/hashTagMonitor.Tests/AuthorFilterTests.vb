@@ -44,6 +44,7 @@ Public Class AuthorFilterTests
         Assert.EndsWith("Network Size: 435", sInfo)
         Assert.False(bUnknownAddable)
         Assert.Equal({"@bob_codes+", "@carol_qa+", "@erin_ui+"}, cMain.OrderBy(Function(s) s))
+        Assert.Equal({80L, 300L, 210L}, UI(Function() frm.SearchUserList.Values.OrderBy(Function(u) u.Handle).Select(Function(u) u.NumberOfFollowers).ToArray))
         Assert.True(UI(Function() frm.chkFilterUsers.Enabled))
 
         ' Closing the wizard drops its changes.
@@ -51,6 +52,28 @@ Public Class AuthorFilterTests
                                          wiz.ctmnuULRemoveAll.PerformClick()
                                          Click(wiz.picClose)
                                      End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub LowRateLimitIsShownAndAddsNoEmptyUser()
+        Dim sOpenMsg As String = "", sAddMsg As String = ""
+        UI(Sub() frm.MyRateLimit180.CurrentRateLimit = 0)
+        InWizard(Sub(wiz)
+                     sOpenMsg = wiz.sbarExMsg.Text
+                     Click(wiz.picClose)
+                 End Sub)
+        Assert.Equal("Twitter API Rate Limit (350/h) Reached (51).", sOpenMsg)
+
+        UI(Sub() frm.MyRateLimit180.CurrentRateLimit = 180)
+        Dim cMain As List(Of String) = InWizard(Sub(wiz)
+                                                    wiz.txNewUser.Text = "@erin_ui "
+                                                    frm.MyRateLimit180.CurrentRateLimit = 10
+                                                    wiz.cmdAddUser.PerformClick()
+                                                    sAddMsg = wiz.sbarExMsg.Text
+                                                    wiz.cmdSaveAndExit.PerformClick()
+                                                End Sub)
+        Assert.StartsWith("About to reach the Twitter Rate Limit", sAddMsg)
+        Assert.Empty(cMain)
     End Sub
 
     <Fact>

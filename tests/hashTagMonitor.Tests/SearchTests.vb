@@ -98,6 +98,35 @@ Public Class SearchTests
     End Sub
 
     <Fact>
+    Public Sub MoreTweetsThanOnePageAreReadPageByPage()
+        Dim oTokens As New Twitterizer.OAuthTokens With {.AccessToken = frm.UserAuthInfo.UserAccessToken.Token, .AccessTokenSecret = frm.UserAuthInfo.UserAccessToken.TokenSecret}
+        For i As Integer = 1 To 120
+            Twitterizer.TwitterStatus.Update(oTokens, "Note " & i & " #bulk", Nothing)
+        Next
+        Search(frm, "#bulk")
+        Assert.Equal(120, UI(Function() frm.LoadedTweets.Count))
+
+        For i As Integer = 1 To 120
+            Twitterizer.TwitterStatus.Update(oTokens, "Later note " & i & " #bulk", Nothing)
+        Next
+        SetPrivate(frm, "dtLastSearch", Now.AddHours(-1))
+        CallPrivate(frm, "tmrClock_Tick", Nothing, EventArgs.Empty)
+        Assert.True(WaitFor(Function() CInt(GetPrivate(frm, "iSearchType")) = 0))
+        Assert.Equal("There are 120 new Tweets, Click here to load them.", UI(Function() frm.lbNewTweetsInfo.Text))
+    End Sub
+
+    <Fact>
+    Public Sub FailedRequestHandsOnItsOwnResultAndMessage()
+        Dim oOptions As New twtSearchOptions With {.HashTags = "#vbnet"}
+        Dim cResults As New List(Of String)
+        Dim oFetch As New twtFetchTweets(New Twitterizer.OAuthTokens, oOptions, Sub(c, sCode, sMsg) cResults.Add(sCode & ": " & sMsg), Sub(b) Return, Sub(r) Return)
+        oFetch.FetchByCount()
+        oFetch.FetchByDate()
+        oFetch.FetchUpdates()
+        Assert.Equal(Enumerable.Repeat("Unauthorized: Could not authenticate you.", 3), cResults)
+    End Sub
+
+    <Fact>
     Public Sub ScrollControlsMoveTheView()
         Search(frm, "#")
         Dim iPanels As Integer = UI(Function() frm.TweetPanels.Count)

@@ -182,16 +182,20 @@ Public Class TweetActionTests
                              End Sub)
         Raise(txText, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, pt.X + 1, pt.Y + 2, 0))
         Assert.Equal("@bob_codes", sHandle)
+        ' A spot with no word under it reads as a plain word.
+        Assert.Equal(twtTweetWord.WORD_WORD, New twtTweetWord().WordType)
     End Sub
 
     <Fact>
     Public Sub ShortLinksAreMadeAndFollowedBack()
-        Dim sTyped As String = "", sMenu As String = "", sPasted As String = ""
+        Dim sTyped As String = "", sTwoLinks As String = "", sMenu As String = "", sPasted As String = ""
         UI(Sub() frm.CurrentSrchOptions.ShortenLinks = True)
         Answer("CreateTweet", Sub(d)
                                   Dim ct As CreateTweet = CType(d, CreateTweet)
-                                  ct.txTwtText.Text = "see http://example.com/typed "
+                                  ct.txTwtText.Text = "see http://example.com/Typed?a=1&b=2 "
                                   sTyped = ct.txTwtText.Text
+                                  ct.txTwtText.Text = "Read http://example.com/first-long-page and http://example.com/second-page and more words after them"
+                                  sTwoLinks = ct.txTwtText.Text
                                   ct.chkTShortenLinks.Checked = False
                                   ct.txTwtText.Text = "see http://example.com/menu"
                                   ct.txTwtText.Select(6, 0)
@@ -205,13 +209,15 @@ Public Class TweetActionTests
                               End Sub)
         UI(Sub() frm.cmdTweet.PerformClick())
         Assert.Matches("^see http://bit\.ly/[0-9a-z]{5} $", sTyped)
+        Assert.Matches("^Read http://bit\.ly/[0-9a-z]{5} and http://bit\.ly/[0-9a-z]{5} and more words after them $", sTwoLinks)
         Assert.Matches("^see http://bit\.ly/[0-9a-z]{5}$", sMenu)
         Assert.Matches("^http://bit\.ly/[0-9a-z]{5} see http://bit\.ly/[0-9a-z]{5}$", sPasted)
 
         Dim sShort As String = sTyped.Split(" "c)(1)
-        Assert.Equal("http://example.com/typed", twtTweetWord.GetLongURL(sShort))
+        Assert.Equal("http://example.com/Typed?a=1&b=2", twtTweetWord.GetLongURL(sShort))
         Assert.True(twtTweetWord.IsLink(sShort))
-        Assert.Equal(sShort, UI(Function() frm.getShort("example.com/typed")))
+        Assert.Equal(sShort, UI(Function() frm.getShort("example.com/Typed?a=1&b=2")))
+        Assert.Equal("https://example.com/secure", twtTweetWord.GetLongURL(UI(Function() frm.getShort("https://example.com/secure"))))
     End Sub
 
 End Class

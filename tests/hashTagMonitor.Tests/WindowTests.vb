@@ -49,6 +49,14 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub SmallScreenShrinksEachStatusItemOnce()
+        Dim cBefore As Single() = UI(Function() frm.sbarStrip.Items.Cast(Of ToolStripItem).Select(Function(i) i.Font.Size).ToArray)
+        SetPrivate(frm, "bSmallScreen", True)
+        CallPrivate(frm, "AdjustFonts", frm)
+        Assert.Equal(cBefore.Select(Function(f) f - 1), UI(Function() frm.sbarStrip.Items.Cast(Of ToolStripItem).Select(Function(i) i.Font.Size).ToArray))
+    End Sub
+
+    <Fact>
     Public Sub AboutShowsProgramInfoAndCloses()
         Dim sVersion As String = "", bClosed As Boolean
         Answer("fAbout", Sub(d)
