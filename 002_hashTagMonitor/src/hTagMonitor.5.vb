@@ -36,12 +36,7 @@ Partial Public Class hTagMonitor
 
         Try
             ' Each follow-up page of a search reports here; True means that page failed.
-            If bCanceled Then
-                sbarExMsg.Text = "Loading more Tweets failed"
-            Else
-                sbarWait.Visible = True
-                sbarStatus.Text = "Loading more Tweets ..."
-            End If
+            If bCanceled Then sbarExMsg.Text = "Loading more Tweets failed"
             sbarStrip.Refresh()
         Catch ex As Exception
         End Try
