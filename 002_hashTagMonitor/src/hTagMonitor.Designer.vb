@@ -943,4 +943,59 @@ Partial Class hTagMonitor
         Me.PerformLayout()
 
     End Sub
+
+    Friend WithEvents lbUserInfo As System.Windows.Forms.Label
+    Friend WithEvents panTweets As System.Windows.Forms.Panel
+    Friend WithEvents picAbout As System.Windows.Forms.PictureBox
+    Friend WithEvents picRegister As System.Windows.Forms.PictureBox
+    Friend WithEvents picBuy As System.Windows.Forms.PictureBox
+    Friend WithEvents chkShowTTips As System.Windows.Forms.CheckBox
+    Friend WithEvents picLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents picClose As System.Windows.Forms.PictureBox
+    Friend WithEvents lbDragBar As System.Windows.Forms.Label
+    Friend WithEvents picTwtUser As System.Windows.Forms.PictureBox
+    Friend WithEvents picAuthenticate As System.Windows.Forms.PictureBox
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents grFilter As System.Windows.Forms.GroupBox
+    Friend WithEvents cmbSavedDefs As System.Windows.Forms.ComboBox
+    Friend WithEvents lbLoadSavedOpt As System.Windows.Forms.Label
+    Friend WithEvents txHashTags As System.Windows.Forms.TextBox
+    Friend WithEvents lbHashTags As System.Windows.Forms.Label
+    Friend WithEvents chkFilterUsers As System.Windows.Forms.CheckBox
+    Friend WithEvents lbrecentCount As System.Windows.Forms.Label
+    Friend WithEvents txRecentCount As System.Windows.Forms.TextBox
+    Friend WithEvents optRecentCount As System.Windows.Forms.RadioButton
+    Friend WithEvents opt48h As System.Windows.Forms.RadioButton
+    Friend WithEvents opt24h As System.Windows.Forms.RadioButton
+    Friend WithEvents opt12h As System.Windows.Forms.RadioButton
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents chkLimitTo As System.Windows.Forms.CheckBox
+    Friend WithEvents chkAutoUpdate As System.Windows.Forms.CheckBox
+    Friend WithEvents picAddNewTweets As System.Windows.Forms.PictureBox
+    Friend WithEvents lbNewTweetsInfo As System.Windows.Forms.Label
+    Friend WithEvents picAddUsers As System.Windows.Forms.PictureBox
+    Friend WithEvents ctmnuUserList As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ctmnuULCheckAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ctmnuULUnCheckAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lstUsers As System.Windows.Forms.ListView
+    Friend WithEvents hdrShow As System.Windows.Forms.ColumnHeader
+    Friend WithEvents hdrName As System.Windows.Forms.ColumnHeader
+    Friend WithEvents cmdTweet As System.Windows.Forms.Button
+    Friend WithEvents panScroll As System.Windows.Forms.Panel
+    Friend WithEvents picScroll As System.Windows.Forms.PictureBox
+    Friend WithEvents picSTop As System.Windows.Forms.PictureBox
+    Friend WithEvents picSBottom As System.Windows.Forms.PictureBox
+    Friend WithEvents picLoadTweets As System.Windows.Forms.PictureBox
+    Friend WithEvents cmbTUsers As System.Windows.Forms.ComboBox
+    Friend WithEvents tmrClock As System.Windows.Forms.Timer
+    Friend WithEvents sbarStrip As System.Windows.Forms.StatusStrip
+    Friend WithEvents sbarWait As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents sbarStatus As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents sbarExMsg As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents sbarSpring As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents sbarClock As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ctmnuHelp As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuTweetUs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEMailUs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGoToFAQ As System.Windows.Forms.ToolStripMenuItem
 End Class
