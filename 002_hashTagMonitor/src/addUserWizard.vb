@@ -1,6 +1,5 @@
 Imports Twitterizer
 Imports System.Text
-Imports CylaZa.pelroriaTextUtilities
 ''' <summary>
 ''' Dialog that edits cUsers in place: adding, removing and checking users change the dictionary
 ''' directly. Rate-limit guards read hTagMonitor.MyRateLimit180.CurrentRateLimit with different

@@ -1,13 +1,7 @@
-Imports hashTag_Monitor.clsGlobal
-Imports hashTag_Monitor.clsGlobal.gblSettings
 Imports hashTag_Monitor.modSearch
 Imports hashTag_Monitor.clsRateLimit
-Imports hashTag_Monitor.modTweets
-Imports hashTag_Monitor.modUsers
-Imports hashTag_Monitor.modTweetShare
 Imports System.Threading
 Imports Twitterizer
-Imports Twitterizer.Core
 
 Imports hashTag_Monitor.clsEnums
 
