@@ -4,7 +4,7 @@ Imports System.Drawing.Drawing2D
 
 ''' <summary>
 ''' This is a borderless dialog for a new post or a reply. Set oTokens, lngInReplyTo, sReplyToSName,
-''' sIncudeHTags and bIgnoreHTFlag before showing it, because Load reads them.
+''' sIncludeHTags and bIgnoreHTFlag before showing it, because Load reads them.
 ''' </summary>
 Public Class CreateTweet
     Private cCheckedLinks As List(Of String)
@@ -26,7 +26,7 @@ Public Class CreateTweet
     Friend bShowToolTips As Boolean = False
     Friend sReplyToSName As String = ""
     Friend oTokens As OAuthTokens
-    Friend sIncudeHTags As String = ""
+    Friend sIncludeHTags As String = ""
     Friend bIgnoreHTFlag As Boolean = False
 
     Public Sub New()
@@ -34,7 +34,7 @@ Public Class CreateTweet
         AddHandler lbDragBar.MouseDown, AddressOf lbDragBar_MouseDown
     End Sub
 
-    Private Sub CreatTweet_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub CreateTweet_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim iR As Integer = 40
         Dim gPath As New Drawing2D.GraphicsPath
         Try
@@ -67,7 +67,7 @@ Public Class CreateTweet
             If Not bIgnoreHTFlag Then
                 ' For example, "@name " & " " & "#a #b" collapses to "@name #a #b ". With no tags
                 ' the lone space is stripped by TextChanged.
-                txTwtText.Text = (txTwtText.Text & " " & sIncudeHTags).TrimEnd().Replace("  ", " ") & " "
+                txTwtText.Text = (txTwtText.Text & " " & sIncludeHTags).TrimEnd().Replace("  ", " ") & " "
             End If
 
             txTwtText.SelectionStart = txTwtText.Text.Length 'place Cursor at tweet end
@@ -216,7 +216,7 @@ Public Class CreateTweet
 
             'Enable the 'Tweet' button only when the user changes the text
             '('Reply' button became enabled because the #tags were inserted into the text.
-            cmdTweet.Enabled = txTwtText.Text.Trim.Length > 0 AndAlso txTwtText.Text.Trim.ToLower <> sIncudeHTags.Trim.ToLower
+            cmdTweet.Enabled = txTwtText.Text.Trim.Length > 0 AndAlso txTwtText.Text.Trim.ToLower <> sIncludeHTags.Trim.ToLower
         Catch ex As Exception
         End Try
     End Sub
@@ -279,12 +279,12 @@ Public Class CreateTweet
 
     Private Sub mnuCtTwtTextShortenLink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCtTwtTextShortenLink.Click
         Try
-            Dim sWord As twtTweetWord = FindWordUCursor()
+            Dim tWord As twtTweetWord = FindWordUCursor()
             ' Replaces the link under the caret with its short one, as typing a link does.
-            If twtTweetWord.IsLink(sWord.Word) Then
-                Dim sShortURL As String = twtTweetWord.getShortURL(twtTweetWord.GetLongURL(sWord.Word))
+            If twtTweetWord.IsLink(tWord.Word) Then
+                Dim sShortURL As String = twtTweetWord.getShortURL(twtTweetWord.GetLongURL(tWord.Word))
                 If sShortURL.Length > 0 Then
-                    txTwtText.Text = txTwtText.Text.Substring(0, sWord.StartIDX) & sShortURL.Trim & txTwtText.Text.Substring(sWord.StartIDX + sWord.Word.Length)
+                    txTwtText.Text = txTwtText.Text.Substring(0, tWord.StartIDX) & sShortURL.Trim & txTwtText.Text.Substring(tWord.StartIDX + tWord.Word.Length)
                 End If
             End If
         Catch ex As Exception

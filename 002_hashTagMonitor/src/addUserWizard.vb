@@ -776,7 +776,7 @@ Public Class addUserWizard
         Try
             ClearUserInfo()
             If lstUsers.SelectedItems.Count = 1 Then
-                ' Writing "@handle " with the trailing space makes txHashTags_TextChanged look the
+                ' Writing "@handle " with the trailing space makes txNewUser_TextChanged look the
                 ' user up in cUsers and fill the info panel, which enables Remove User.
                 With cUsers(lstUsers.SelectedItems.Item(0).Name) 'Get Twitter User data        
                     If .Handle.Length > 0 Then
@@ -815,7 +815,7 @@ Public Class addUserWizard
     ''' <summary> 
     ''' Formats/Checks input in user control text field 
     ''' </summary> 
-    Private Sub txHashTags_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txNewUser.TextChanged
+    Private Sub txNewUser_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txNewUser.TextChanged
         Try
 
             ' Assigning Text here raises TextChanged again, and the second pass sees "@" and only

@@ -405,11 +405,11 @@ Partial Public Class hTagMonitor
 
     Friend Sub PlayTweetFail()
         Try
-            Dim splTweetOK As New SoundPlayer
-            splTweetOK.Stream = My.Resources._error
-            splTweetOK.Load()
-            splTweetOK.Play()
-            splTweetOK.Dispose()
+            Dim splTweetFail As New SoundPlayer
+            splTweetFail.Stream = My.Resources._error
+            splTweetFail.Load()
+            splTweetFail.Play()
+            splTweetFail.Dispose()
         Catch ex As Exception
 
         End Try
@@ -432,7 +432,7 @@ Partial Public Class hTagMonitor
 
             Dim frmNewTweet As New CreateTweet()
             frmNewTweet.oTokens = oTokens
-            frmNewTweet.sIncudeHTags = txHashTags.Text.Trim
+            frmNewTweet.sIncludeHTags = txHashTags.Text.Trim
             frmNewTweet.lngInReplyTo = lngInReplyTo
             frmNewTweet.sReplyToSName = sInReplyToName
             frmNewTweet.bIgnoreHTFlag = bIgnoreHTagFlag

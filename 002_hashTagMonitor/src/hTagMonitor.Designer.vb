@@ -51,9 +51,9 @@ Partial Class hTagMonitor
         Me.ckExclRTs = New System.Windows.Forms.CheckBox()
         Me.tmrClock = New System.Windows.Forms.Timer(Me.components)
         Me.ctmnuTweet = New System.Windows.Forms.ContextMenuStrip(Me.components)
-        Me.AddToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.TweetToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuViewProfile = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuAddUser = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuTweet = New System.Windows.Forms.ToolStripMenuItem()
         Me.picHelp = New System.Windows.Forms.PictureBox()
         Me.sbarStrip = New System.Windows.Forms.StatusStrip()
         Me.sbarWait = New System.Windows.Forms.ToolStripProgressBar()
@@ -591,36 +591,36 @@ Partial Class hTagMonitor
         '
         'ctmnuTweet
         '
-        Me.ctmnuTweet.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AddToolStripMenuItem, Me.ToolStripMenuItem2, Me.TweetToolStripMenuItem})
+        Me.ctmnuTweet.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuViewProfile, Me.mnuAddUser, Me.mnuTweet})
         Me.ctmnuTweet.Name = "ctmnuTweet"
         Me.ctmnuTweet.Size = New System.Drawing.Size(141, 82)
         '
-        'AddToolStripMenuItem
+        'mnuViewProfile
         '
-        Me.AddToolStripMenuItem.Image = Global.hashTag_Monitor.My.Resources.Resources.mnuUser20
-        Me.AddToolStripMenuItem.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.AddToolStripMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.AddToolStripMenuItem.Name = "AddToolStripMenuItem"
-        Me.AddToolStripMenuItem.Size = New System.Drawing.Size(140, 26)
-        Me.AddToolStripMenuItem.Text = "View Profile"
+        Me.mnuViewProfile.Image = Global.hashTag_Monitor.My.Resources.Resources.mnuUser20
+        Me.mnuViewProfile.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.mnuViewProfile.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.mnuViewProfile.Name = "mnuViewProfile"
+        Me.mnuViewProfile.Size = New System.Drawing.Size(140, 26)
+        Me.mnuViewProfile.Text = "View Profile"
         '
-        'ToolStripMenuItem2
+        'mnuAddUser
         '
-        Me.ToolStripMenuItem2.Image = Global.hashTag_Monitor.My.Resources.Resources.mnuPlus20
-        Me.ToolStripMenuItem2.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.ToolStripMenuItem2.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
-        Me.ToolStripMenuItem2.Size = New System.Drawing.Size(140, 26)
-        Me.ToolStripMenuItem2.Text = "Add User"
+        Me.mnuAddUser.Image = Global.hashTag_Monitor.My.Resources.Resources.mnuPlus20
+        Me.mnuAddUser.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.mnuAddUser.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.mnuAddUser.Name = "mnuAddUser"
+        Me.mnuAddUser.Size = New System.Drawing.Size(140, 26)
+        Me.mnuAddUser.Text = "Add User"
         '
-        'TweetToolStripMenuItem
+        'mnuTweet
         '
-        Me.TweetToolStripMenuItem.Image = Global.hashTag_Monitor.My.Resources.Resources.mnuTweet20
-        Me.TweetToolStripMenuItem.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.TweetToolStripMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.TweetToolStripMenuItem.Name = "TweetToolStripMenuItem"
-        Me.TweetToolStripMenuItem.Size = New System.Drawing.Size(140, 26)
-        Me.TweetToolStripMenuItem.Text = "Tweet"
+        Me.mnuTweet.Image = Global.hashTag_Monitor.My.Resources.Resources.mnuTweet20
+        Me.mnuTweet.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.mnuTweet.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.mnuTweet.Name = "mnuTweet"
+        Me.mnuTweet.Size = New System.Drawing.Size(140, 26)
+        Me.mnuTweet.Text = "Tweet"
         '
         'picHelp
         '

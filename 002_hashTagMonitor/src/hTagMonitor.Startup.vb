@@ -16,21 +16,21 @@ Partial Public Class hTagMonitor
         Get
             ' Like the other lazy getters here, this never returns Nothing; an empty object is
             ' created on the first read.
-            If IsNothing(iRLimit15) Then iRLimit15 = New twtRateLimit(15)
-            Return iRLimit15
+            If IsNothing(oRLimit15) Then oRLimit15 = New twtRateLimit(15)
+            Return oRLimit15
         End Get
         Set(value As twtRateLimit)
-            iRLimit15 = value
+            oRLimit15 = value
         End Set
     End Property
 
     Friend Property MyRateLimit180 As twtRateLimit
         Get
-            If IsNothing(iRLimit180) Then iRLimit180 = New twtRateLimit(SEARCH_SLOW)
-            Return iRLimit180
+            If IsNothing(oRLimit180) Then oRLimit180 = New twtRateLimit(SEARCH_SLOW)
+            Return oRLimit180
         End Get
         Set(value As twtRateLimit)
-            iRLimit180 = value
+            oRLimit180 = value
         End Set
     End Property
 

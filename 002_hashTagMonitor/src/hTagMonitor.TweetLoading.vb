@@ -18,7 +18,7 @@ Partial Public Class hTagMonitor
     ''' Callable from any thread. Off the UI thread the call is marshalled with Invoke, which waits
     ''' until SearchUpdate_Local has finished on the UI thread. Any exception is swallowed.
     ''' </summary>
-    Public Sub SearchUpdate_Reomote(ByVal bCanceled As Boolean)
+    Public Sub SearchUpdate_Remote(ByVal bCanceled As Boolean)
 
         Try
             If Me.InvokeRequired Then

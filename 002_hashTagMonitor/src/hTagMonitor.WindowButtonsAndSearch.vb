@@ -583,7 +583,7 @@ Partial Public Class hTagMonitor
                 ' above.
                 twtSrchOpt.SinceID = oThreadSrchOptions.SinceID
 
-                oThreadFetchTweets = New twtFetchTweets(twtOAuth, twtSrchOpt, AddressOf SearchCompleted_Remote, AddressOf SearchUpdate_Reomote, AddressOf RateLimitUpdate_Remote)
+                oThreadFetchTweets = New twtFetchTweets(twtOAuth, twtSrchOpt, AddressOf SearchCompleted_Remote, AddressOf SearchUpdate_Remote, AddressOf RateLimitUpdate_Remote)
                 Select Case iSrchType
                     Case SRCH_BYCOUNT
                         thTweetSearch = New System.Threading.Thread(AddressOf oThreadFetchTweets.FetchByDate)

@@ -21,15 +21,15 @@ Partial Public Class hTagMonitor
     Friend WithEvents lbQueryInfo As System.Windows.Forms.Label
     Friend WithEvents lbQryInfoHeader As System.Windows.Forms.Label
     Friend WithEvents ctmnuTweet As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents AddToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents TweetToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAddUser As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewProfile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTweet As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ckExclRTs As System.Windows.Forms.CheckBox
     Friend WithEvents lbUserInfoGroup As System.Windows.Forms.Label
 
     Dim bSmallScreen = False
-    Dim iRLimit15 As twtRateLimit
-    Dim iRLimit180 As twtRateLimit
+    Dim oRLimit15 As twtRateLimit
+    Dim oRLimit180 As twtRateLimit
     Friend CachedUserLists As cachedLists
     ''' <summary>
     ''' The three rerun presets are 300, 180 and 90; the rerun interval starts at the shortest of

@@ -398,8 +398,8 @@ Public Class twtFetchTweets
         'flag is initialized to false to indicate whether or not we found any matching tweets...
         Dim bFound As Boolean = False
 
-        'sSinceID 
-        Dim sSinceID As UInt64 = 0
+        'uMaxID: lowest tweet ID seen so far
+        Dim uMaxID As UInt64 = 0
 
         'twtIDList : List of decimal
         Dim twtIDList As New List(Of Decimal)
@@ -445,8 +445,8 @@ Public Class twtFetchTweets
                     'if the date list does not contain an index for the tweet ts.id
                     If Not twtIDList.Contains(ts.Id) Then twtIDList.Add(ts.Id)
 
-                    'if the current ID for the tweet is smaller than sSinceID prep for next group of tweets
-                    If CType(ts.Id, ULong) < sSinceID OrElse sSinceID = 0 Then sSinceID = CType(ts.Id, ULong)
+                    'if the current ID for the tweet is smaller than uMaxID prep for next group of tweets
+                    If CType(ts.Id, ULong) < uMaxID OrElse uMaxID = 0 Then uMaxID = CType(ts.Id, ULong)
                     'set the bLimitReached flag to false or true. 
                     bLimitReached = iTwitterSearchLimit <= twtFetched.Count
                     'exit the loop while we are still ahead.
@@ -464,9 +464,9 @@ Public Class twtFetchTweets
                 End If
                 'And provided that it wasn;t a miserable failure
                 If Not bLimitReached Then
-                    ' Here sSinceID holds the lowest ID seen, and MaxId is set one below it, so the
+                    ' Here uMaxID holds the lowest ID seen, and MaxId is set one below it, so the
                     ' next request starts strictly older, as in FetchByCount.
-                    twSrchOpt.MaxId = sSinceID - 1
+                    twSrchOpt.MaxId = uMaxID - 1
                     sErrCode = "0"
                     tweets = TwitterSearch.Search(oAccessTokens, sSearchString, twSrchOpt)
                     'Call the Rate Limit update event to let the app know what is going on.

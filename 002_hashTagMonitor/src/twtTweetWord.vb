@@ -18,8 +18,8 @@ Public Class twtTweetWord
 	Public Shared Function IsLink(ByVal sWord As String) As Boolean
 		Try
 			Dim sCheckWord As String = sWord.ToLower.Trim
-			Dim bCheckBype As Boolean = (sCheckWord.StartsWith("http://") OrElse sCheckWord.StartsWith("https://"))
-			If bCheckBype = False Then
+			Dim bLinkCheck As Boolean = (sCheckWord.StartsWith("http://") OrElse sCheckWord.StartsWith("https://"))
+			If bLinkCheck = False Then
 				Return False
 			Else
 				Select Case sCheckWord
@@ -90,18 +90,16 @@ Public Class twtTweetWord
 			If Not bLinkCheck Then
 				Return sBaseURL
 			Else
-				Dim sjsonGoogle As String
-				Dim sGoogleResponse As String
+				Dim sBitlyResponse As String
 				Dim oWC As New WebClient
 				Dim sURL As String
-				sjsonGoogle = ""
 				sURL = "http://api.bit.ly/shorten?version=2.0.1&" _
 					& "longUrl=" _
 					& Uri.EscapeDataString(sBaseURL.Trim) & "&" _
 					& "login=BITLY_LOGIN&" _
 					& "apiKey=BITLY_API_KEY"
-				sGoogleResponse = oWC.DownloadString(sURL)
-				Dim jsonBitLy As New bitlyResponse(sGoogleResponse)
+				sBitlyResponse = oWC.DownloadString(sURL)
+				Dim jsonBitLy As New bitlyResponse(sBitlyResponse)
 				Return jsonBitLy.Results.ShortURL
 
 			End If

@@ -112,7 +112,7 @@ Public Class userDetail
 			With frmTweet
                 .oTokens = oTokens
 
-                .sIncudeHTags = hTagMonitor.CurrentSrchOptions.IncludeHashTags
+                .sIncludeHTags = hTagMonitor.CurrentSrchOptions.IncludeHashTags
                 ' An id of 0 sends the reply addressed only by screen name, not tied to any
                 ' status.
                 .lngInReplyTo = 0
