@@ -154,7 +154,7 @@ Partial Public Class hTagMonitor
                     'search is using since_id and max_id, we're just scanning thru tweets we
                     'haven't seen yet.
                     If Now.Subtract(dtLastSearch).TotalSeconds > iSearchReRunInterval Then
-                        StartScan(2)
+                        StartScan(SRCH_UPDATE)
                     End If
                 Else
                     'search is using since or until, we're doing a new search to look
@@ -467,9 +467,9 @@ Partial Public Class hTagMonitor
             Dim iScrollValue As Integer = 0
             'Determine what the target tweet's actual list idx should be
             Select Case iUnit
-                Case 1 'nav by single tweet
+                Case SCROLL_BY_ONE 'nav by single tweet
                     iScrollValue = 1
-                Case 2 'nav by page
+                Case SCROLL_BY_SCREEN 'nav by page
                     ' Paging moves by one full set of panels.
                     iScrollValue = TweetPanels.Count
                 Case Else ' a custom value
@@ -478,9 +478,9 @@ Partial Public Class hTagMonitor
                     If iUnit > 2 AndAlso iUnit < TweetPanels.Count Then iScrollValue = iUnit
             End Select
             Select Case iDirection
-                Case 1 'scroll up
+                Case SCROLL_UP 'scroll up
                     iTargetTweetIDX -= iScrollValue
-                Case 2 'scroll down
+                Case SCROLL_DOWN 'scroll down
                     iTargetTweetIDX += iScrollValue
             End Select
             'Keep the value of iTargetTweetIDX between min and max
@@ -501,7 +501,7 @@ Partial Public Class hTagMonitor
     End Function
     Private Sub picSTop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picSTop.Click
         Try
-            Dim iNewTweetTopIDX As Integer = ScrollTweets(1, 1)
+            Dim iNewTweetTopIDX As Integer = ScrollTweets(SCROLL_UP, SCROLL_BY_ONE)
             Dim iNewScrollTop As Integer = picScroll.Top
             Select Case iNewTweetTopIDX
                 Case Is < 0
@@ -528,7 +528,7 @@ Partial Public Class hTagMonitor
 
     Private Sub picSBottom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picSBottom.Click
         Try
-            Dim iNewTweetTopIDX As Integer = ScrollTweets(2, 1)
+            Dim iNewTweetTopIDX As Integer = ScrollTweets(SCROLL_DOWN, SCROLL_BY_ONE)
             Dim iNewScrollTop As Integer = picScroll.Top
             Select Case iNewTweetTopIDX
                 Case Is < 0

@@ -114,16 +114,16 @@ Partial Public Class hTagMonitor
                 chkFilterUsers.Checked = .FilterByUser
                 ' Limit values 0 and 5 leave the limit box unchecked; 1 to 4 choose one of the
                 ' options below.
-                chkLimitTo.Checked = (.Limit <> 0) And (.Limit <> 5)
+                chkLimitTo.Checked = (.Limit <> twtSearchOptions.LIMIT_NONE) And (.Limit <> twtSearchOptions.LIMIT_SINCE)
 
-                Select Case CInt(.Limit)
-                    Case 1
+                Select Case .Limit
+                    Case twtSearchOptions.LIMIT_12H
                         opt12h.Checked = True
-                    Case 2
+                    Case twtSearchOptions.LIMIT_24H
                         opt24h.Checked = True
-                    Case 3
+                    Case twtSearchOptions.LIMIT_48H
                         opt48h.Checked = True
-                    Case 4
+                    Case twtSearchOptions.LIMIT_COUNT
                         optRecentCount.Checked = True
                         ' The count text is refreshed only in mode 4; other modes keep whatever
                         ' txRecentCount showed before.
@@ -559,9 +559,9 @@ Partial Public Class hTagMonitor
             With cCrntWord
 
                 Select Case .WordType
-                    ' WordType 1 also gets the hand cursor, but TweetWordClick acts only on types
-                    ' 2 and 3.
-                    Case 1, 2, 3
+                    ' A link also gets the hand cursor, but TweetWordClick acts only on users and
+                    ' hashtags.
+                    Case twtTweetWord.WORD_LINK, twtTweetWord.WORD_USER, twtTweetWord.WORD_HASHTAG
                         Me.Cursor = Cursors.Hand
                     Case Else
                         Me.Cursor = Cursors.Default
@@ -628,11 +628,11 @@ Partial Public Class hTagMonitor
 
                 Select Case .WordType
 
-                    Case 2
+                    Case twtTweetWord.WORD_USER
 
                         UserClick(.Word)
 
-                    Case 3
+                    Case twtTweetWord.WORD_HASHTAG
 
                         ' The "#" is removed and sent as %23, e.g. "#dotnet" gives q=%23dotnet.
                         Dim sSearchURL As String = "http://twitter.com/search?q=" & "%23" & .Word.Replace("#", "")

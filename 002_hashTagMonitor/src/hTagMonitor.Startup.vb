@@ -16,7 +16,7 @@ Partial Public Class hTagMonitor
         Get
             ' Like the other lazy getters here, this never returns Nothing; an empty object is
             ' created on the first read.
-            If IsNothing(oRLimit15) Then oRLimit15 = New twtRateLimit(15)
+            If IsNothing(oRLimit15) Then oRLimit15 = New twtRateLimit(RATE_LIMIT_15)
             Return oRLimit15
         End Get
         Set(value As twtRateLimit)
@@ -26,7 +26,7 @@ Partial Public Class hTagMonitor
 
     Friend Property MyRateLimit180 As twtRateLimit
         Get
-            If IsNothing(oRLimit180) Then oRLimit180 = New twtRateLimit(SEARCH_SLOW)
+            If IsNothing(oRLimit180) Then oRLimit180 = New twtRateLimit(RATE_LIMIT_180)
             Return oRLimit180
         End Get
         Set(value As twtRateLimit)
@@ -295,15 +295,15 @@ Partial Public Class hTagMonitor
                 ' Limit codes: 0 none, 1 is 12h, 2 is 24h, 3 is 48h, 4 is a recent count. The
                 ' count is set only for code 4, and non-numeric text becomes 0.
                 If Not chkLimitTo.Checked Then
-                    .Limit = 0
+                    .Limit = twtSearchOptions.LIMIT_NONE
                 ElseIf opt12h.Checked Then
-                    .Limit = 1
+                    .Limit = twtSearchOptions.LIMIT_12H
                 ElseIf opt24h.Checked Then
-                    .Limit = 2
+                    .Limit = twtSearchOptions.LIMIT_24H
                 ElseIf opt48h.Checked Then
-                    .Limit = 3
+                    .Limit = twtSearchOptions.LIMIT_48H
                 ElseIf optRecentCount.Checked Then
-                    .Limit = 4
+                    .Limit = twtSearchOptions.LIMIT_COUNT
                     .RecentLimitCount = CInt(IIf(IsNumeric(txRecentCount.Text), txRecentCount.Text, "0"))
                 End If
                 ' The options hold the same dictionary instance as SearchUserList, not a separate

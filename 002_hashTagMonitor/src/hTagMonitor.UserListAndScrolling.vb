@@ -302,18 +302,18 @@ Partial Public Class hTagMonitor
             Dim ptTest As New Point(ptMid.X, Me.picScroll.Location.Y)
             Dim ptEnd As New Point(Me.picScroll.Location.X + Me.picScroll.Width, Me.picScroll.Location.Y + Me.picScroll.Height)
 
-            Dim lavailScroll As Integer = 0
+            Dim lavailScroll As Integer = SCROLL_NONE
             Dim lTScroll As Integer
 
             ' lavailScroll is 1 for a click above the thumb, 2 for one below it and 0 for a click
             ' on the thumb itself.
             If ptCursor.Y < ptTest.Y Then
-                lavailScroll = 1
+                lavailScroll = SCROLL_UP
             ElseIf ptCursor.Y > ptEnd.Y Then
-                lavailScroll = 2
+                lavailScroll = SCROLL_DOWN
             End If
 
-            lTScroll = ScrollTweets(lavailScroll, 2)     ''Scroll Full Page at a TIME
+            lTScroll = ScrollTweets(lavailScroll, SCROLL_BY_SCREEN)     ''Scroll Full Page at a TIME
 
             Dim TopY As Integer = Me.picScroll.Top
             ' A negative lTScroll reloads from the start, zero puts the thumb at the top, and the
@@ -376,15 +376,15 @@ Partial Public Class hTagMonitor
 
         Try
 
-            Dim lavailScroll As Integer = 0
+            Dim lavailScroll As Integer = SCROLL_NONE
             Dim lTScroll As Integer
 
             ' A positive Delta maps to direction 1, like a click above the thumb; a zero or
             ' negative Delta maps to 2.
             If e.Delta > 0 Then
-                lavailScroll = 1
+                lavailScroll = SCROLL_UP
             Else
-                lavailScroll = 2
+                lavailScroll = SCROLL_DOWN
             End If
 
             lTScroll = ScrollTweets(lavailScroll, 3)

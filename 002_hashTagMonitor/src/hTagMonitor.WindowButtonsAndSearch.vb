@@ -500,7 +500,7 @@ Partial Public Class hTagMonitor
                 End If
                 sSrchCompHash = oThreadSrchOptions.SearchChangeHash
                 oThreadSrchOptions.CheckForMoreTweets = True
-                StartScan(1)
+                StartScan(SRCH_BYCOUNT)
                 tmrClock.Enabled = True
             Else
                 Throw New ApplicationException("Invalid License Key (1967")
@@ -650,7 +650,7 @@ Partial Public Class hTagMonitor
             ' scan.
             bRunningSearch = False
             If sExCode = "0" Then
-                If iSearchType = 1 Then
+                If iSearchType = SEARCH_NEW Then
                     LoadedTweets = New Dictionary(Of Integer, twtTweet)
                     NewTweets = New Dictionary(Of Integer, twtTweet)
                     For intCnt = 0 To oResult.Count - 1
@@ -718,7 +718,7 @@ Partial Public Class hTagMonitor
                 iSearchReRunInterval = SEARCH_FAST
             End If
             ' Reset so a stale type is not reused before the next StartScan sets it.
-            iSearchType = 0
+            iSearchType = SEARCH_NONE
         Catch ex As Exception
 
         End Try
@@ -740,10 +740,10 @@ Partial Public Class hTagMonitor
 
     Private Sub RateLimitUpdate_Local(ByVal twtRateLimit As RateLimiting)
         Try
-            If twtRateLimit.Total = SEARCH_SLOW Then
+            If twtRateLimit.Total = RATE_LIMIT_180 Then
                 MyRateLimit180.SetLimits(twtRateLimit)
             Else
-                If twtRateLimit.Total = 15 Then
+                If twtRateLimit.Total = RATE_LIMIT_15 Then
                     MyRateLimit15.SetLimits(twtRateLimit)
                 End If
             End If

@@ -78,19 +78,19 @@ Public Class twtFetchTweets
                 Select Case oSrchOptions.Limit
                     ' Dates are taken from local Now when the object is built, not when a fetch
                     ' runs.
-                    Case 1 'past 12 hours
+                    Case twtSearchOptions.LIMIT_12H 'past 12 hours
                         .SinceDate = Now.AddHours(-12)
 
-                    Case 2 'past 24 hours
+                    Case twtSearchOptions.LIMIT_24H 'past 24 hours
                         .SinceDate = Now().AddHours(-24)
 
-                    Case 3 'past 48 hours (Max age for very basic twitter - free accounts.)
+                    Case twtSearchOptions.LIMIT_48H 'past 48 hours (Max age for very basic twitter - free accounts.)
                         .SinceDate = Now().AddHours(-48)
 
-                    Case 4 'by Count
+                    Case twtSearchOptions.LIMIT_COUNT 'by Count
                         iGetCount = oSrchOptions.RecentLimitCount
 
-                    Case 5 'since a tweet ID (last tweet read)
+                    Case twtSearchOptions.LIMIT_SINCE 'since a tweet ID (last tweet read)
                         ' Only this case sets SinceId, and FetchUpdates keeps it on every request
                         ' it sends.
                         twSrchOpt.SinceId = oSrchOptions.SinceID
