@@ -32,7 +32,6 @@ Partial Public Class hTagMonitor
     Friend Function IsSavedPreset(tSrchOpt As twtSearchOptions) As String
         Try
             Dim sTweetHashTags As String = tSrchOpt.Hash
-            Dim sResult As String = ""
             ' Returns the name of the first preset whose Hash matches. The result is an empty
             ' string when none match or on any error.
             For Each opPresetItem As twtSearchOptions In SavedSearchPresets.Values

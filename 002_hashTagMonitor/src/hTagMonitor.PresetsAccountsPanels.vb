@@ -166,8 +166,6 @@ Partial Public Class hTagMonitor
 
     Private Sub TwtAuthenticate()
 
-        Dim iRLimit As Integer = 816
-
         Try
 
             sbarExMsg.Text = ""

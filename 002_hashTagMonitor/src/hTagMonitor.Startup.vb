@@ -68,7 +68,6 @@ Partial Public Class hTagMonitor
             Return oTUser
         End Get
         Set(value As Twitterizer.TwitterUser)
-            oTUser = New Twitterizer.TwitterUser()
             oTUser = value
         End Set
     End Property
@@ -548,7 +547,7 @@ Partial Public Class hTagMonitor
             InitializePresets()
 
             sFile = (sAppDataStorage & "\LastOpt.bin").Replace("\\", "\")
-            Dim oLast As twtSearchOptions = New twtSearchOptions
+            Dim oLast As twtSearchOptions
             If IO.File.Exists(sFile) Then
                 oLast = twtSearchOptions.DeSerializeSrchOpt(sFile)
             Else

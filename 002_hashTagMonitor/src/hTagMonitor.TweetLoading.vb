@@ -173,7 +173,7 @@ Partial Public Class hTagMonitor
                 ' Rate-limit information is recorded before the result is checked, so failed
                 ' requests still update it.
                 Call RateLimitUpdate_Local(tTweet.RateLimiting)
-                Dim twTweet As New TwitterStatus
+                Dim twTweet As TwitterStatus
                 If tTweet.Result = RequestResult.Success Then
                     twTweet = tTweet.ResponseObject
                     tSetTweet.RetweetCount = twTweet.RetweetCount

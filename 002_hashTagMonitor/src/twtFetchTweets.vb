@@ -171,7 +171,7 @@ Public Class twtFetchTweets
                 For Each ts As TwitterSearchResult In tweets.ResponseObject
                     'cast the ts.ID as a Long and only process the search if it has an ID greater than 0 OR
                     '     the ID is NOT found in the twtIDList list. 
-                    If CType(ts.Id > 0, Long) <> 0 AndAlso Not twtIDList.Contains(ts.Id) Then
+                    If ts.Id > 0 AndAlso Not twtIDList.Contains(ts.Id) Then
                         'set bFound (found a matching tweet) to true. 
                         bFound = True
 

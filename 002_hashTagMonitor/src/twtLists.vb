@@ -164,7 +164,7 @@ Public Class cachedLists
                 Return New cachedLists
             End If
             Dim formatter As New BinaryFormatter
-            Dim oLists As New cachedLists
+            Dim oLists As cachedLists
             Using stream As FileStream = File.OpenRead(sPath)
                 ' If the file holds another type or is damaged, the cast or Deserialize throws and
                 ' an empty cache is returned, so callers cannot tell a bad file from a missing one.

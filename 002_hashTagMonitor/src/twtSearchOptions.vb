@@ -65,7 +65,7 @@ Public Class twtSearchOptions
 				Return New twtSearchOptions
 			Else
 				Dim bf As New BinaryFormatter
-				Dim oReturn As New twtSearchOptions
+				Dim oReturn As twtSearchOptions
 				Using fs As FileStream = File.OpenRead(sPath)
 					oReturn = CType(bf.Deserialize(fs), twtSearchOptions)
 				End Using
@@ -100,7 +100,7 @@ Public Class twtSearchOptions
 				Return New Dictionary(Of String, twtSearchOptions)
 			Else
 				Dim bf As New BinaryFormatter
-				Dim oReturn As New Dictionary(Of String, twtSearchOptions)
+				Dim oReturn As Dictionary(Of String, twtSearchOptions)
 				Using fs As FileStream = File.OpenRead(sPath)
 					oReturn = CType(bf.Deserialize(fs), Dictionary(Of String, twtSearchOptions))
 				End Using

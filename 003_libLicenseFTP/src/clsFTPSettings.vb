@@ -222,7 +222,7 @@ Public Class clsFTPSettings
             ' Windows line ends become LF so that one split handles both styles. A stray CR is
             ' trimmed off by clsSetting.
             sSettings = sSettings.Replace(vbCr & vbLf, vbLf)
-            Dim lSettings As List(Of String) = CType(New List(Of String)(sSettings.Split(CType(vbLf, Char))), List(Of String))
+            Dim lSettings As List(Of String) = New List(Of String)(sSettings.Split(CType(vbLf, Char)))
             Dim cSetting As clsSetting
             For i As Integer = 0 To lSettings.Count - 1
                 cSetting = New clsSetting(lSettings(i))
