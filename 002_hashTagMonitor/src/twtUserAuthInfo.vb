@@ -23,7 +23,7 @@ Public Class twtUserAuthInfo
         Try
             If sPath.Length = 0 OrElse Not File.Exists(sPath) Then Return New twtUserAuthInfo()
             Dim Deserializer As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-            Dim oRes As New twtUserAuthInfo()
+            Dim oRes As twtUserAuthInfo
             Using SerializedStream As System.IO.FileStream = System.IO.File.OpenRead(sPath)
                 oRes = CType(Deserializer.Deserialize(SerializedStream), twtUserAuthInfo)
             End Using
@@ -50,7 +50,7 @@ Public Class twtUserAuthInfo
         Try
             If sPath.Length = 0 OrElse Not File.Exists(sPath) Then Return New Dictionary(Of String, twtUserAuthInfo)
             Dim Deserializer As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-            Dim oRes As New Dictionary(Of String, twtUserAuthInfo)()
+            Dim oRes As Dictionary(Of String, twtUserAuthInfo)
             Using SerializedStream As System.IO.FileStream = System.IO.File.OpenRead(sPath)
                 oRes = CType(Deserializer.Deserialize(SerializedStream), Dictionary(Of String, twtUserAuthInfo))
             End Using
