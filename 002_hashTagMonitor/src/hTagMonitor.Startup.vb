@@ -169,7 +169,7 @@ Partial Public Class hTagMonitor
 
             'Serialize the last used list of lists to the AppData folder
             sFile = (sAppDataStorage & "\ListCache.bin").Replace("\\", "\")
-            Call cachedLists.SeralizeUserLists(CachedUserLists, sFile)
+            Call cachedLists.SerializeUserLists(CachedUserLists, sFile)
 
             SaveLastUser()
 
@@ -573,7 +573,7 @@ Partial Public Class hTagMonitor
 
             'Read the previously serialized list of lists to a local Generic Dictionary
             sFile = (sAppDataStorage & "\ListCache.bin").Replace("\\", "\")
-            CachedUserLists = cachedLists.DeSeralizeUserLists(sFile)
+            CachedUserLists = cachedLists.DeSerializeUserLists(sFile)
 
         Catch ex As Exception
             ' Any failure stops the remaining restore steps, so later items such as the list cache

@@ -132,9 +132,9 @@ Public Class cachedLists
     Dim cTLstCache As Dictionary(Of Decimal, twtListMembers)
 
     ''' <summary>
-    ''' Seralizes the collection to disk as a .dat file
+    ''' Serializes the collection to disk as a .dat file
     ''' </summary>
-    Public Shared Function SeralizeUserLists(ByVal oLists As cachedLists, ByVal sPath As String) As Boolean
+    Public Shared Function SerializeUserLists(ByVal oLists As cachedLists, ByVal sPath As String) As Boolean
         Try
             Dim formatter As New BinaryFormatter
             ' FileMode.Create truncates an existing file, so the seek to the end below stays at
@@ -153,9 +153,9 @@ Public Class cachedLists
     End Function
 
     ''' <summary>
-    ''' deseralizes a cachedLists collection from disk.
+    ''' deserializes a cachedLists collection from disk.
     ''' </summary>
-    Public Shared Function DeSeralizeUserLists(ByVal sPath As String) As cachedLists
+    Public Shared Function DeSerializeUserLists(ByVal sPath As String) As cachedLists
 
         Try
             ' An empty path or a missing file yields an empty cache rather than an error. A
